@@ -1,0 +1,50 @@
+Partial Class Main_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents Mark_TreeView As System.Windows.Forms.TreeView
+    Friend WithEvents Separator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 删除记录DC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 复制_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 剪切_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 粘贴_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新建目录NM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ADWeb As System.Windows.Forms.WebBrowser
+    Friend WithEvents AD_Timer As System.Windows.Forms.Timer
+    Friend WithEvents 加入书签AM As System.Windows.Forms.ToolStripComboBox
+    Friend WithEvents 全选_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConBoder As System.Windows.Forms.SplitContainer
+    Friend WithEvents 添加照片AP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除照片DP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents PictureNode As System.Windows.Forms.PictureBox
+    Friend WithEvents CM_Pic As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 自动缩放AS As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 导出图片EP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除图片DP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 替换HToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 查找_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全部导出AP As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清空图片DA As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextSep1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 段落_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 字体_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除密码CM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 加密记录JM As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 系统SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 修改密码Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 清除密码Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 合并子级EN As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 分割当前记录MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents NodePre As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents NodeNex As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents NodeExp As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ToolStrip_Con As System.Windows.Forms.ToolStrip
+    Friend WithEvents 新建NToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 打开OToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 保存SToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator6 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 撤销UToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 重做RToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 还原ToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator7 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 剪切UToolStripButton As System.Windows.Forms.ToolStripButton
+End Class

@@ -1,0 +1,55 @@
+Partial Class Main_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents 复制CToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 粘贴PToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents ToolStripSeparator5 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 自动换行_ToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 格式字体_ToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents 清除格式_ToolStrip As System.Windows.Forms.ToolStripButton
+    Friend WithEvents Separator_ma As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 压缩数据Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TackPlace As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents ProgressBar_Con As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents ProgressBar_Tree As System.Windows.Forms.ToolStripProgressBar
+    Friend WithEvents 插入特殊符号MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 撤销_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextSep0 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 删除_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextSep2 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents RichTextMenu As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 添加图片AT As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 段落格式_ToolStrip As System.Windows.Forms.ToolStripSplitButton
+    Friend WithEvents 居中Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 左Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 右Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip0 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 作为上标Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 作为下标Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ToolStrip1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 首行缩进Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 项目符号Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 帮助LToolStripButton As System.Windows.Forms.ToolStripButton
+    Friend WithEvents toolStripSeparator4 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 设置常用短语MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 文本相关转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 半角全角转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 全角半角转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 中英标点转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 英中标点转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 大写小写转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 小写大写转换MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextSep3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 插入_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 符号_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 时间_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 日期_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 图片_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 日期时间_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Separator_Cp As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 检查更新_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 辅助ToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tool_计算器 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tool_命令行 As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Tool_讲述人 As System.Windows.Forms.ToolStripMenuItem
+End Class

@@ -1,0 +1,52 @@
+Partial Class Main_Form
+    Inherits System.Windows.Forms.Form
+
+    Friend WithEvents FormBoder As System.Windows.Forms.SplitContainer
+    Friend WithEvents OpenFileAll As System.Windows.Forms.OpenFileDialog
+    Friend WithEvents TreeMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 新建记录NC As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents StatusStrip_Tree As System.Windows.Forms.StatusStrip
+    Friend WithEvents Status_CurNode As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents StatusStrip_Con As System.Windows.Forms.StatusStrip
+    Friend WithEvents 文件FToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 新建NToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator1 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 保存SToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 另存为AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator2 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 退出XToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents toolStripSeparator3 As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents 工具TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除所有断行MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 删除所有空行MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents RichTextStatu As System.Windows.Forms.ToolStripStatusLabel
+    Friend WithEvents 打开OToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents 替换_Tool As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents FontDialog1 As System.Windows.Forms.FontDialog
+    Friend WithEvents ToolStripSeparator13 As System.Windows.Forms.ToolStripSeparator
+    Private WithEvents 编辑EToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 撤消UToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 重做RToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 剪切TToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 复制CToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 粘贴PToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 查找FToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents 全选AToolStripMenuItem As System.Windows.Forms.ToolStripMenuItem
+    Private WithEvents MenuStrip1 As System.Windows.Forms.MenuStrip
+    Friend WithEvents SaveFileAll As System.Windows.Forms.SaveFileDialog
+    Friend WithEvents 转换文本编码MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents ConText As System.Windows.Forms.RichTextBox
+    Friend WithEvents MarkMenuStrip As System.Windows.Forms.ContextMenuStrip
+    Friend WithEvents 删除书签MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents Separator_Tool As System.Windows.Forms.ToolStripSeparator
+    Friend WithEvents AllFolderBrowser As System.Windows.Forms.FolderBrowserDialog
+    Friend WithEvents TreeImage As System.Windows.Forms.ImageList
+    Friend WithEvents 新建分类MenuItem As System.Windows.Forms.ToolStripMenuItem
+    Friend WithEvents TabControl1 As System.Windows.Forms.TabControl
+    Friend WithEvents TabPage1 As System.Windows.Forms.TabPage
+    Friend WithEvents Dir_TreeView As System.Windows.Forms.TreeView
+    Friend WithEvents TabPage2 As System.Windows.Forms.TabPage
+    Private WithEvents TextBox_FindText As System.Windows.Forms.TextBox
+    Friend WithEvents Search_TreeView As System.Windows.Forms.TreeView
+    Friend WithEvents TabPage3 As System.Windows.Forms.TabPage
+End Class
