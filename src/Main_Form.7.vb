@@ -4,7 +4,6 @@ Imports System.IO
 Partial Public Class Main_Form
     Inherits System.Windows.Forms.Form
 
-    Private Declare Auto Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal procHandle As IntPtr, ByVal min As Integer, ByVal max As Integer) As Boolean
 
     Public Sub DelPic(ByVal NodePath As String)
         Try

@@ -1,0 +1,106 @@
+/* Stand-in for the Windows DLL functions the program calls (kernel32, user32, shell32), which
+ * Mono can't have here; App.config maps those DLLs to this library. SetProcessWorkingSetSize,
+ * RegisterHotKey and UnregisterHotKey only report success: this host has no global hot keys.
+ * SHFileOperation does FO_DELETE for real: each path goes to the freedesktop trash. */
+#include <errno.h>
+#include <limits.h>
+#include <stdint.h>
+#include <stdio.h>
+#include <stdlib.h>
+#include <string.h>
+#include <sys/stat.h>
+#include <time.h>
+#include <unistd.h>
+
+int SetProcessWorkingSetSize(void *process, int min, int max) { return 1; }
+int RegisterHotKey(void *hwnd, int id, int modifiers, int vk) { return 1; }
+int UnregisterHotKey(void *hwnd, int id) { return 1; }
+
+/* The layout of the program's SHFILEOPSTRUCT class (sequential, Unicode strings). */
+typedef struct {
+    void *hwnd;
+    uint32_t wFunc;
+    const uint16_t *pFrom;
+    const uint16_t *pTo;
+    uint16_t fFlags;
+    int32_t fAnyOperationsAborted;
+    void *hNameMappings;
+    const uint16_t *lpszProgressTitle;
+} SHFILEOPSTRUCT;
+
+/* UTF-16 to UTF-8; backslashes become slashes. Returns the units read, NUL included. */
+static size_t to_utf8(const uint16_t *s, char *out, size_t size) {
+    size_t i = 0, n = 0;
+    for (; s[i]; i++) {
+        uint32_t c = s[i];
+        if (c >= 0xD800 && c < 0xDC00 && s[i + 1] >= 0xDC00 && s[i + 1] < 0xE000)
+            c = 0x10000 + ((c - 0xD800) << 10) + (s[++i] - 0xDC00);
+        if (c == '\\') c = '/';
+        if (n + 5 >= size) break;
+        if (c < 0x80) out[n++] = c;
+        else if (c < 0x800) { out[n++] = 0xC0 | c >> 6; out[n++] = 0x80 | (c & 0x3F); }
+        else if (c < 0x10000) { out[n++] = 0xE0 | c >> 12; out[n++] = 0x80 | (c >> 6 & 0x3F); out[n++] = 0x80 | (c & 0x3F); }
+        else { out[n++] = 0xF0 | c >> 18; out[n++] = 0x80 | (c >> 12 & 0x3F); out[n++] = 0x80 | (c >> 6 & 0x3F); out[n++] = 0x80 | (c & 0x3F); }
+    }
+    out[n] = 0;
+    return i + 1;
+}
+
+static int copy_file(const char *from, const char *to) {
+    FILE *in = fopen(from, "rb"), *out = in ? fopen(to, "wb") : NULL;
+    char buf[65536];
+    size_t n;
+    int ok = out != NULL;
+    while (ok && (n = fread(buf, 1, sizeof buf, in)) > 0) ok = fwrite(buf, 1, n, out) == n;
+    if (in) fclose(in);
+    if (out && fclose(out) != 0) ok = 0;
+    return ok ? unlink(from) : -1;
+}
+
+/* Moves one file to $XDG_DATA_HOME/Trash (or ~/.local/share/Trash), with its .trashinfo. */
+static int trash(const char *path) {
+    char home[PATH_MAX], dir[PATH_MAX], target[PATH_MAX], info[PATH_MAX], full[PATH_MAX];
+    const char *data = getenv("XDG_DATA_HOME"), *name = strrchr(path, '/');
+    struct stat st;
+    name = name ? name + 1 : path;
+    if (data && *data) snprintf(home, sizeof home, "%s/Trash", data);
+    else snprintf(home, sizeof home, "%s/.local/share/Trash", getenv("HOME") ? getenv("HOME") : ".");
+    if (lstat(path, &st) != 0 || !realpath(path, full)) return -1;
+    snprintf(dir, sizeof dir, "%s/files", home);
+    snprintf(info, sizeof info, "%s/info", home);
+    char parent[PATH_MAX];
+    snprintf(parent, sizeof parent, "%s", home);
+    for (char *p = parent + 1; *p; p++) if (*p == '/') { *p = 0; mkdir(parent, 0700); *p = '/'; }
+    mkdir(home, 0700); mkdir(dir, 0700); mkdir(info, 0700);
+    /* A name already in the trash gets a number: Note.mdb, Note.2.mdb, Note.3.mdb ... */
+    const char *dot = strrchr(name, '.');
+    int stem = dot && dot != name ? (int)(dot - name) : (int)strlen(name);
+    for (int i = 1;; i++) {
+        if (i == 1) snprintf(target, sizeof target, "%s/%s", dir, name);
+        else snprintf(target, sizeof target, "%s/%.*s.%d%s", dir, stem, name, i, name + stem);
+        if (access(target, F_OK) != 0) break;
+    }
+    const char *base = strrchr(target, '/') + 1;
+    snprintf(info, sizeof info, "%s/info/%s.trashinfo", home, base);
+    FILE *f = fopen(info, "w");
+    if (!f) return -1;
+    char date[32];
+    time_t now = time(NULL);
+    strftime(date, sizeof date, "%Y-%m-%dT%H:%M:%S", localtime(&now));
+    fprintf(f, "[Trash Info]\nPath=%s\nDeletionDate=%s\n", full, date);
+    fclose(f);
+    if (rename(path, target) == 0) return 0;
+    if (errno == EXDEV && copy_file(path, target) == 0) return 0;
+    unlink(info);
+    return -1;
+}
+
+#define FO_DELETE 3
+
+int SHFileOperation(SHFILEOPSTRUCT *op) {
+    char path[PATH_MAX];
+    if (op->wFunc != FO_DELETE) return 1;
+    for (const uint16_t *p = op->pFrom; p && *p; p += to_utf8(p, path, sizeof path))
+        if (trash(path) != 0) return 2;
+    return 0;
+}
