@@ -50,8 +50,9 @@ Partial Public Class Main_Form
             Exit Sub
         End If
         ' Cleared first so that a note without pictures does not show the previous note's picture
-        ' count.
+        ' count or description.
         PicIndex = 0
+        PicID = 0
         PicCStr = ""
         Try
             Dim sqlC As String = "SELECT * FROM 记录 WHERE 编号=?"
@@ -131,7 +132,7 @@ Partial Public Class Main_Form
             Dim AccessConn As New OleDbConnection(AccessConnectionString)
             AccessConn.Open()
             Dim AccessDB As New OleDbDataAdapter(sqlCP, AccessConn)
-            AccessDB.SelectCommand.Parameters.AddWithValue("?", Dir_TreeView.SelectedNode.Name)
+            AccessDB.SelectCommand.Parameters.AddWithValue("?", SNodeID)
             AccessConn.Close()
             Dim Accessds As New DataSet
             AccessDB.Fill(Accessds)

@@ -161,9 +161,9 @@ Partial Public Class Main_Form
             Dim NodePath As String = Dir_TreeView.SelectedNode.Name
             Dim sql As String
             If PictureNode.SizeMode = PictureBoxSizeMode.Zoom Then
-                sql = "UPDATE 记录 SET 自动缩放=True WHERE 节点=?"
+                sql = "UPDATE 记录 SET 自动缩放=True WHERE 编号=?"
             Else
-                sql = "UPDATE 记录 SET 自动缩放=False WHERE 节点=?"
+                sql = "UPDATE 记录 SET 自动缩放=False WHERE 编号=?"
             End If
             Dim Conn As OleDb.OleDbConnection
             Conn = New OleDb.OleDbConnection(AccessConnectionString)

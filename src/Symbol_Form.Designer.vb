@@ -32,17 +32,17 @@ Partial Class Symbol_Form
         Me.ListBox_Symbol.ColumnWidth = 36
         Me.ListBox_Symbol.Font = New System.Drawing.Font("宋体", 12.0!, System.Drawing.FontStyle.Regular, System.Drawing.GraphicsUnit.Point, CType(134, Byte))
         Me.ListBox_Symbol.FormattingEnabled = True
-        Me.ListBox_Symbol.ItemHeight = 16
+        Me.ListBox_Symbol.ItemHeight = 20
         Me.ListBox_Symbol.Items.AddRange(New Object() {"①", "②", "③", "④", "⑤", "⑥", "★", "☆", "●", "○", "■", "□", "◆", "◇", "▲", "△", "※", "→", "←", "↑", "↓", "°", "±", "×", "÷", "≈", "≠", "≤", "≥", "∞", "√", "§", "№", "℃", "￥", "‰", "【】", "《》", "「」", "…", "—", "·"})
         Me.ListBox_Symbol.Location = New System.Drawing.Point(8, 8)
         Me.ListBox_Symbol.MultiColumn = True
         Me.ListBox_Symbol.Name = "ListBox_Symbol"
-        Me.ListBox_Symbol.Size = New System.Drawing.Size(260, 116)
+        Me.ListBox_Symbol.Size = New System.Drawing.Size(260, 164)
         Me.ListBox_Symbol.TabIndex = 0
         '
         'Button_Insert
         '
-        Me.Button_Insert.Location = New System.Drawing.Point(8, 132)
+        Me.Button_Insert.Location = New System.Drawing.Point(8, 180)
         Me.Button_Insert.Name = "Button_Insert"
         Me.Button_Insert.Size = New System.Drawing.Size(80, 25)
         Me.Button_Insert.TabIndex = 1
@@ -51,7 +51,7 @@ Partial Class Symbol_Form
         '
         'Button_Close
         '
-        Me.Button_Close.Location = New System.Drawing.Point(188, 132)
+        Me.Button_Close.Location = New System.Drawing.Point(188, 180)
         Me.Button_Close.Name = "Button_Close"
         Me.Button_Close.Size = New System.Drawing.Size(80, 25)
         Me.Button_Close.TabIndex = 2
@@ -64,7 +64,7 @@ Partial Class Symbol_Form
         Me.AutoScaleDimensions = New System.Drawing.SizeF(6.0!, 12.0!)
         Me.AutoScaleMode = System.Windows.Forms.AutoScaleMode.Font
         Me.CancelButton = Me.Button_Close
-        Me.ClientSize = New System.Drawing.Size(276, 165)
+        Me.ClientSize = New System.Drawing.Size(276, 213)
         Me.Controls.Add(Me.Button_Close)
         Me.Controls.Add(Me.Button_Insert)
         Me.Controls.Add(Me.ListBox_Symbol)

@@ -25,21 +25,42 @@ Module TestHost
         Return t
     End Function
 
-    ''' <summary>Runs body on the UI thread; an exception, or a minute without an end, fails the test.</summary>
+    ''' <summary>Dialogs that a test waits for (WhenDialog) and has not answered yet.</summary>
+    Private Expected As Integer
+
+    ''' <summary>
+    ''' Runs body on the UI thread. An exception, a dialog the test didn't wait for (it is closed
+    ''' and named), or a minute without an end fails the test.
+    ''' </summary>
     Sub OnUI(ByVal body As Action)
         Dim failure As Exception = Nothing
         Dim done As New ManualResetEventSlim
         Work.Add(Sub()
+                     Dim guard As New System.Windows.Forms.Timer With {.Interval = 300}
+                     AddHandler guard.Tick, Sub()
+                                                Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                                If Expected > 0 Or dialog Is Nothing Then Exit Sub
+                                                failure = New Exception("Unexpected dialog: " & dialog.Text & " " & MessageText(dialog))
+                                                dialog.Close()
+                                            End Sub
+                     guard.Start()
+                     Expected = 0
                      Try
                          body()
                      Catch ex As Exception
-                         failure = ex
+                         failure = If(failure, ex)
                      End Try
+                     guard.Dispose()
                      done.Set()
                  End Sub)
-        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI thread is blocked (a message box?).")
+        If Not done.Wait(TimeSpan.FromMinutes(1)) Then Throw New TimeoutException("The UI thread is blocked.")
         If failure IsNot Nothing Then Throw New Exception(failure.Message, failure)
     End Sub
+
+    Function MessageText(ByVal box As Form) As String
+        Dim field = box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Return If(field Is Nothing, "", field.GetValue(box))
+    End Function
 
     ReadOnly Property Forms As 烂笔头.My.MyProject.MyForms
         Get
@@ -64,10 +85,14 @@ Module TestHost
         Return file
     End Function
 
-    ''' <summary>Reads the program's database directly, to see what a job stored.</summary>
+    ''' <summary>Reads Note.mdb directly, to see what a job stored.</summary>
     Function Query(ByVal sql As String, ByVal ParamArray values As Object()) As DataTable
+        Return QueryDb("Note", sql, values)
+    End Function
+
+    Function QueryDb(ByVal name As String, ByVal sql As String, ByVal ParamArray values As Object()) As DataTable
         Dim table As New DataTable
-        Using conn As New SqliteConnection("Data Source=" & Path.Combine(ProgramDir, "Note.mdb")), cmd As New SqliteCommand(sql, conn)
+        Using conn As New SqliteConnection("Data Source=" & Path.Combine(ProgramDir, name & ".mdb")), cmd As New SqliteCommand(sql, conn)
             For Each v As Object In values
                 cmd.Parameters.Add(New SqliteParameter With {.Value = v})
             Next
@@ -87,11 +112,13 @@ Module TestHost
     ''' program) and hands it to answer, as a user would answer it.
     ''' </summary>
     Sub WhenDialog(ByVal answer As Action(Of Form))
+        Expected += 1
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 20}
         AddHandler timer.Tick, Sub()
                                    Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
                                    If dialog Is Nothing Then Exit Sub
                                    timer.Dispose()
+                                   Expected -= 1
                                    answer(dialog)
                                End Sub
         timer.Start()
@@ -101,7 +128,7 @@ Module TestHost
     Function AnswerMessage(ByVal result As DialogResult) As List(Of String)
         Dim said As New List(Of String)
         WhenDialog(Sub(box)
-                       said.Add(box.GetType().GetField("msgbox_text", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(box))
+                       said.Add(MessageText(box))
                        box.DialogResult = result
                    End Sub)
         Return said
@@ -123,21 +150,23 @@ Module TestHost
     End Function
 
     ''' <summary>
-    ''' A fresh Note.mdb and no saved settings, then the program started as My.MyApplication
+    ''' A fresh Note.mdb and no saved settings (unless fresh is False), then the program started as My.MyApplication
     ''' starts it: Notify_Form is the main form and shows Main_Form.
     ''' </summary>
-    Function StartProgram() As 烂笔头.Main_Form
+    Function StartProgram(Optional ByVal fresh As Boolean = True) As 烂笔头.Main_Form
         For Each f As Form In Application.OpenForms.Cast(Of Form).ToList()
             f.Dispose()
         Next
-        For Each f As String In Directory.GetFiles(ProgramDir, "*.mdb")
-            IO.File.Delete(f)
-        Next
-        NewDatabase("Note")
-        Try
-            DeleteSetting("MyNote")
-        Catch ex As ArgumentException
-        End Try
+        If fresh Then
+            For Each f As String In Directory.GetFiles(ProgramDir, "*.mdb")
+                IO.File.Delete(f)
+            Next
+            NewDatabase("Note")
+            Try
+                DeleteSetting("MyNote")
+            Catch ex As ArgumentException
+            End Try
+        End If
         Forms.Notify_Form.Show()
         Application.DoEvents()
         Return Forms.Main_Form

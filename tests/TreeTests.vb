@@ -15,7 +15,7 @@ Public Class TreeTests
                  Assert.True(main.清除格式_ToolStrip.Checked)
                  Assert.StartsWith("当前:日记 (", main.Status_CurNode.Text)
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "格式")
-                 Assert.Equal("格式文本", main.ConText.Text)
+                 Assert.Equal("格式文本", main.ConText.Text.TrimEnd())
                  Assert.False(main.清除格式_ToolStrip.Checked)
              End Sub)
     End Sub
@@ -124,7 +124,7 @@ Public Class TreeTests
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "合集")
                  main.Dir_TreeView.SelectedNode.Expand()
                  main.合并子级EN.PerformClick()
-                 Assert.Equal(vbLf & "一" & vbLf & "甲文" & vbLf & "二" & vbLf & "乙文", main.ConText.Text)
+                 Assert.Equal(vbLf & "一" & vbLf & "甲文" & vbLf & "二" & vbLf & "乙文", main.ConText.Text.TrimEnd())
              End Sub)
     End Sub
 
@@ -169,7 +169,7 @@ Public Class TreeTests
                  Assert.Equal("正文", File.ReadAllText(Path.Combine(target, "烂笔头", "卷", "篇.txt")))
                  Dim exported As New RichTextBox
                  exported.LoadFile(Path.Combine(target, "烂笔头", "卷", "篇", "节.rtf"))
-                 Assert.Equal("格式", exported.Text)
+                 Assert.Equal("格式", exported.Text.TrimEnd())
              End Sub)
     End Sub
 

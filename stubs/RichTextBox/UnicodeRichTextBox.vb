@@ -1,0 +1,196 @@
+' Stand-in for two members of Mono's System.Windows.Forms.RichTextBox that are seen to fail here
+' (Mono 6.8): Rtf's getter and SaveFile(path). Mono's RTF writer puts a character above U+007F
+' out as \' and its code in hex, so 格 (U+683C) becomes \'683C, which every reader, Mono's own
+' too, takes as the byte 68 and the text "3C". In a run of text that also holds \, { or }, it
+' escapes those only within as many characters of its output as the run is long, so the
+' backslash of a \' escape gets doubled and a later \, { or } is left bare (a lone } even ends
+' the document). Every Chinese note that went through Rtf or SaveFile came back garbled. Here
+' each run of text in Mono's RTF is found again with the box's own text and written anew, a
+' character above U+007F as \uN? (N its signed 16-bit code, which Mono's reader takes back);
+' the rest of Mono's RTF is kept. The setter and LoadFile are Mono's: its reader is right.
+Imports System.Text
+
+Public Class UnicodeRichTextBox
+    Inherits System.Windows.Forms.RichTextBox
+
+    ''' <summary>Mono's RTF has this group right before the body.</summary>
+    Private Const Generator As String = "{\*\generator Mono RichTextBox;}"
+    Private Shared ReadOnly Reserved As Char() = {"\"c, "{"c, "}"c}
+
+    Public Shadows Property Rtf As String
+        Get
+            Return Repair(MyBase.Rtf, MyBase.Text)
+        End Get
+        Set(ByVal value As String)
+            MyBase.Rtf = value
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' Writes Rtf to the file, in ASCII as Mono does. Like .NET's, and unlike Mono's (which writes
+    ''' plain text unless the name ends in ".rtf"), it always writes RTF.
+    ''' </summary>
+    Public Shadows Sub SaveFile(ByVal path As String)
+        IO.File.WriteAllText(path, Rtf, Encoding.ASCII)
+    End Sub
+
+    ''' <summary>
+    ''' Mono's RTF with the runs of text of its body written anew. The body has control words (each
+    ''' maybe followed by a space) and line breaks between the runs, which follow the text in order;
+    ''' a run lies within a line of the text, its line break included. As Mono's RTF alone is
+    ''' ambiguous (a bare \ may be followed by a control word), the runs are searched depth first:
+    ''' each step is a piece of the text's line that Mono writes as what comes next (MonoForm), the
+    ''' longest first; a step that leads nowhere is remembered and another one tried. RTF that is not
+    ''' Mono's is given back as it is; when no way through is found, only the \' escapes are
+    ''' replaced (Escapes).
+    ''' </summary>
+    Private Shared Function Repair(ByVal rtf As String, ByVal text As String) As String
+        Dim start As Integer = rtf.IndexOf(Generator, StringComparison.Ordinal)
+        If start < 0 Then Return rtf
+        start += Generator.Length
+        ' Each step: where its run starts in rtf (after the separators) and in text, the length of
+        ' the run tried last and the length of its form.
+        Dim steps As New List(Of Integer()) From {New Integer() {Separators(rtf, start, text, 0), 0, Integer.MaxValue, 0}}
+        Dim dead As New HashSet(Of Long)
+        Do While steps.Count > 0
+            Dim s As Integer() = steps(steps.Count - 1)
+            If s(1) = text.Length AndAlso rtf.Substring(s(0)).Trim() = "}" Then Exit Do
+            Dim length As Integer = If(s(1) = text.Length, 0, NextRun(rtf, s(0), text, s(1), s(2)))
+            If length = 0 Then
+                dead.Add(CLng(s(0)) << 32 Or s(1))
+                steps.RemoveAt(steps.Count - 1)
+            Else
+                s(2) = length
+                s(3) = MonoForm(text.Substring(s(1), length)).Length
+                Dim i As Integer = Separators(rtf, s(0) + s(3), text, s(1) + length)
+                If Not dead.Contains(CLng(i) << 32 Or (s(1) + length)) Then steps.Add(New Integer() {i, s(1) + length, Integer.MaxValue, 0})
+            End If
+        Loop
+        If steps.Count = 0 Then Return Escapes(rtf, text)
+
+        Dim result As New StringBuilder(rtf, 0, start, rtf.Length + 16)
+        Dim j As Integer = start
+        For Each s As Integer() In steps
+            result.Append(rtf, j, s(0) - j)
+            If s(1) < text.Length Then AppendRun(result, text.Substring(s(1), s(2)))
+            j = s(0) + s(3)
+        Next
+        Return result.Append(rtf, j, rtf.Length - j).ToString()
+    End Function
+
+    ''' <summary>Where the control words and line breaks (those that are not the text's) end.</summary>
+    Private Shared Function Separators(ByVal rtf As String, ByVal i As Integer, ByVal text As String, ByVal p As Integer) As Integer
+        Do While i < rtf.Length
+            If rtf(i) = "\"c AndAlso i + 1 < rtf.Length AndAlso IsLetter(rtf(i + 1)) Then
+                i += 1
+                Do While i < rtf.Length AndAlso IsLetter(rtf(i))
+                    i += 1
+                Loop
+                If i < rtf.Length AndAlso rtf(i) = "-"c Then i += 1
+                Do While i < rtf.Length AndAlso Char.IsDigit(rtf(i))
+                    i += 1
+                Loop
+                If i < rtf.Length AndAlso rtf(i) = " "c Then i += 1
+            ElseIf (rtf(i) = vbCr OrElse rtf(i) = vbLf) AndAlso (p = text.Length OrElse text(p) <> rtf(i)) Then
+                i += 1
+            Else
+                Exit Do
+            End If
+        Loop
+        Return i
+    End Function
+
+    ''' <summary>
+    ''' The length of the longest piece of text from p, within its line and shorter than below,
+    ''' that Mono writes as what follows in rtf at i; 0 if there is none.
+    ''' </summary>
+    Private Shared Function NextRun(ByVal rtf As String, ByVal i As Integer, ByVal text As String, ByVal p As Integer, ByVal below As Integer) As Integer
+        Dim lineEnd As Integer = text.IndexOf(vbLf, p, StringComparison.Ordinal)
+        Dim last As Integer = If(lineEnd < 0, text.Length, lineEnd + 1)
+        ' Pieces that hold \, { or } are tried one by one.
+        Dim plain As Integer = text.IndexOfAny(Reserved, p, last - p)
+        If plain < 0 Then plain = last
+        Dim length As Integer = Math.Min(below - 1, last - p)
+        Do While p + length > plain
+            If Follows(rtf, i, MonoForm(text.Substring(p, length))) Then Return length
+            length -= 1
+        Loop
+        ' Mono writes a piece without them character by character.
+        Dim matched As Integer = 0
+        Do While matched < length
+            Dim form As String = MonoForm(text(p + matched))
+            If Not Follows(rtf, i, form) Then Exit Do
+            i += form.Length
+            matched += 1
+        Loop
+        Return matched
+    End Function
+
+    ''' <summary>
+    ''' Mono's RTF with each \' escape of its body that stands for a character above U+007F written
+    ''' as \uN?: the k-th \' escape (\\ pairs skipped) is the k-th such character of the text, whose
+    ''' code tells how many hex digits follow.
+    ''' </summary>
+    Private Shared Function Escapes(ByVal rtf As String, ByVal text As String) As String
+        Dim i As Integer = rtf.IndexOf(Generator, StringComparison.Ordinal) + Generator.Length
+        Dim result As New StringBuilder(rtf, 0, i, rtf.Length + 16)
+        Dim p As Integer = 0
+        Do While i < rtf.Length
+            If rtf(i) = "\"c AndAlso i + 1 < rtf.Length Then
+                If rtf(i + 1) = "'"c Then
+                    Do While p < text.Length AndAlso Convert.ToInt32(text(p)) < 128
+                        p += 1
+                    Loop
+                    If p < text.Length AndAlso Follows(rtf, i, MonoForm(text(p))) Then
+                        i += MonoForm(text(p)).Length
+                        AppendRun(result, text(p))
+                        p += 1
+                        Continue Do
+                    End If
+                End If
+                result.Append(rtf, i, 2)
+                i += 2
+            Else
+                result.Append(rtf(i))
+                i += 1
+            End If
+        Loop
+        Return result.ToString()
+    End Function
+
+    ''' <summary>What Mono's writer puts out for a run of text (RichTextBox.EmitRTFText).</summary>
+    Private Shared Function MonoForm(ByVal run As String) As String
+        Dim form As New StringBuilder(run.Length + 8)
+        For Each c As Char In run
+            If Convert.ToInt32(c) > 127 Then form.Append("\'").Append(Convert.ToInt32(c).ToString("X")) Else form.Append(c)
+        Next
+        If run.IndexOfAny(Reserved) > -1 Then
+            form.Replace("\", "\\", 0, run.Length)
+            form.Replace("{", "\{", 0, run.Length)
+            form.Replace("}", "\}", 0, run.Length)
+        End If
+        Return form.ToString()
+    End Function
+
+    ''' <summary>A run of text as RTF: \, { and } escaped, a character above U+007F as \uN?.</summary>
+    Private Shared Sub AppendRun(ByVal rtf As StringBuilder, ByVal run As String)
+        For Each c As Char In run
+            Dim code As Integer = Convert.ToInt32(c)
+            If code > 127 Then
+                rtf.Append("\u").Append(If(code > 32767, code - 65536, code)).Append("?"c)
+            ElseIf Array.IndexOf(Reserved, c) > -1 Then
+                rtf.Append("\"c).Append(c)
+            Else
+                rtf.Append(c)
+            End If
+        Next
+    End Sub
+
+    Private Shared Function Follows(ByVal rtf As String, ByVal i As Integer, ByVal form As String) As Boolean
+        Return i + form.Length <= rtf.Length AndAlso String.CompareOrdinal(rtf, i, form, 0, form.Length) = 0
+    End Function
+
+    Private Shared Function IsLetter(ByVal c As Char) As Boolean
+        Return (c >= "a"c AndAlso c <= "z"c) OrElse (c >= "A"c AndAlso c <= "Z"c)
+    End Function
+End Class
