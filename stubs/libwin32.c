@@ -100,7 +100,9 @@ static int trash(const char *path) {
 int SHFileOperation(SHFILEOPSTRUCT *op) {
     char path[PATH_MAX];
     if (op->wFunc != FO_DELETE) return 1;
-    for (const uint16_t *p = op->pFrom; p && *p; p += to_utf8(p, path, sizeof path))
+    for (const uint16_t *p = op->pFrom; p && *p;) {
+        p += to_utf8(p, path, sizeof path);
         if (trash(path) != 0) return 2;
+    }
     return 0;
 }

@@ -108,14 +108,14 @@ Module TestHost
     End Sub
 
     ''' <summary>
-    ''' Waits on the UI thread for the next modal dialog (a message box, or a form of the
-    ''' program) and hands it to answer, as a user would answer it.
+    ''' Waits on the UI thread for the next modal dialog of the given type (MessageBoxForm for a
+    ''' message box, or a form of the program) and hands it to answer, as a user would answer it.
     ''' </summary>
-    Sub WhenDialog(ByVal answer As Action(Of Form))
+    Sub WhenDialog(ByVal type As String, ByVal answer As Action(Of Form))
         Expected += 1
         Dim timer As New System.Windows.Forms.Timer With {.Interval = 20}
         AddHandler timer.Tick, Sub()
-                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible)
+                                   Dim dialog As Form = Application.OpenForms.Cast(Of Form).FirstOrDefault(Function(f) f.Modal AndAlso f.Visible AndAlso f.GetType().Name = type)
                                    If dialog Is Nothing Then Exit Sub
                                    timer.Dispose()
                                    Expected -= 1
@@ -127,7 +127,7 @@ Module TestHost
     ''' <summary>Answers the next message box with result; the list returned gets its text.</summary>
     Function AnswerMessage(ByVal result As DialogResult) As List(Of String)
         Dim said As New List(Of String)
-        WhenDialog(Sub(box)
+        WhenDialog("MessageBoxForm", Sub(box)
                        said.Add(MessageText(box))
                        box.DialogResult = result
                    End Sub)

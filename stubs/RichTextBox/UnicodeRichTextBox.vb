@@ -40,22 +40,22 @@ Public Class UnicodeRichTextBox
     ''' a run lies within a line of the text, its line break included. As Mono's RTF alone is
     ''' ambiguous (a bare \ may be followed by a control word), the runs are searched depth first:
     ''' each step is a piece of the text's line that Mono writes as what comes next (MonoForm), the
-    ''' longest first; a step that leads nowhere is remembered and another one tried. RTF that is not
-    ''' Mono's is given back as it is; when no way through is found, only the \' escapes are
-    ''' replaced (Escapes).
+    ''' shortest first; a step that leads nowhere is remembered and a longer one tried. Any way
+    ''' through gives the text back. RTF that is not Mono's is given back as it is; when no way
+    ''' through is found, only the \' escapes are replaced (Escapes).
     ''' </summary>
     Private Shared Function Repair(ByVal rtf As String, ByVal text As String) As String
         Dim start As Integer = rtf.IndexOf(Generator, StringComparison.Ordinal)
         If start < 0 Then Return rtf
         start += Generator.Length
-        ' Each step: where its run starts in rtf (after the separators) and in text, the length of
-        ' the run tried last and the length of its form.
-        Dim steps As New List(Of Integer()) From {New Integer() {Separators(rtf, start, text, 0), 0, Integer.MaxValue, 0}}
+        ' Each step: where its piece starts in rtf (after the separators) and in text, the length
+        ' of the piece tried last and the length of its form.
+        Dim steps As New List(Of Integer()) From {New Integer() {Separators(rtf, start, text, 0), 0, 0, 0}}
         Dim dead As New HashSet(Of Long)
         Do While steps.Count > 0
             Dim s As Integer() = steps(steps.Count - 1)
             If s(1) = text.Length AndAlso rtf.Substring(s(0)).Trim() = "}" Then Exit Do
-            Dim length As Integer = If(s(1) = text.Length, 0, NextRun(rtf, s(0), text, s(1), s(2)))
+            Dim length As Integer = If(s(1) = text.Length, 0, NextPiece(rtf, s(0), text, s(1), s(2)))
             If length = 0 Then
                 dead.Add(CLng(s(0)) << 32 Or s(1))
                 steps.RemoveAt(steps.Count - 1)
@@ -63,7 +63,7 @@ Public Class UnicodeRichTextBox
                 s(2) = length
                 s(3) = MonoForm(text.Substring(s(1), length)).Length
                 Dim i As Integer = Separators(rtf, s(0) + s(3), text, s(1) + length)
-                If Not dead.Contains(CLng(i) << 32 Or (s(1) + length)) Then steps.Add(New Integer() {i, s(1) + length, Integer.MaxValue, 0})
+                If Not dead.Contains(CLng(i) << 32 Or (s(1) + length)) Then steps.Add(New Integer() {i, s(1) + length, 0, 0})
             End If
         Loop
         If steps.Count = 0 Then Return Escapes(rtf, text)
@@ -101,29 +101,45 @@ Public Class UnicodeRichTextBox
     End Function
 
     ''' <summary>
-    ''' The length of the longest piece of text from p, within its line and shorter than below,
+    ''' The length of the shortest piece of text from p, within its line and longer than after,
     ''' that Mono writes as what follows in rtf at i; 0 if there is none.
     ''' </summary>
-    Private Shared Function NextRun(ByVal rtf As String, ByVal i As Integer, ByVal text As String, ByVal p As Integer, ByVal below As Integer) As Integer
+    Private Shared Function NextPiece(ByVal rtf As String, ByVal i As Integer, ByVal text As String, ByVal p As Integer, ByVal after As Integer) As Integer
         Dim lineEnd As Integer = text.IndexOf(vbLf, p, StringComparison.Ordinal)
         Dim last As Integer = If(lineEnd < 0, text.Length, lineEnd + 1)
-        ' Pieces that hold \, { or } are tried one by one.
         Dim plain As Integer = text.IndexOfAny(Reserved, p, last - p)
         If plain < 0 Then plain = last
-        Dim length As Integer = Math.Min(below - 1, last - p)
-        Do While p + length > plain
+        Dim length As Integer = after + 1
+        ' Mono writes a piece without \, { or } character by character.
+        If p + length <= plain Then
+            Dim j As Integer = i
+            For k As Integer = 0 To length - 1
+                Dim form As String = MonoForm(text(p + k))
+                If Not Follows(rtf, j, form) Then Exit For
+                j += form.Length
+                If k = length - 1 Then Return length
+            Next
+            length = plain - p + 1
+        End If
+        ' A piece with them begins with those of its characters whose form in full (all escaped)
+        ' ends within as many characters as the piece is long: once one of these differs, no longer
+        ' piece fits.
+        Dim limit As Integer = Integer.MaxValue
+        Dim full As Integer = 0
+        For k As Integer = p To last - 1
+            Dim form As String = MonoForm(text(k))
+            If Convert.ToInt32(text(k)) > 127 Then form = "\" & form
+            full += form.Length
+            If Not Follows(rtf, i + full - form.Length, form) Then
+                limit = full
+                Exit For
+            End If
+        Next
+        Do While p + length <= last AndAlso length < limit
             If Follows(rtf, i, MonoForm(text.Substring(p, length))) Then Return length
-            length -= 1
+            length += 1
         Loop
-        ' Mono writes a piece without them character by character.
-        Dim matched As Integer = 0
-        Do While matched < length
-            Dim form As String = MonoForm(text(p + matched))
-            If Not Follows(rtf, i, form) Then Exit Do
-            i += form.Length
-            matched += 1
-        Loop
-        Return matched
+        Return 0
     End Function
 
     ''' <summary>
