@@ -1,0 +1,82 @@
+Imports System.IO
+
+''' <summary>Common phrases, the hot keys that send them, and adding several text files.</summary>
+Public Class PhraseTests
+
+    ''' <summary>Sends WM_HOTKEY with the id RegisterHotKey was given, as the system does.</summary>
+    Private Sub HotKey(ByVal id As Integer)
+        Dim notify = Forms.Notify_Form
+        Dim m As Message = Message.Create(notify.Handle, 烂笔头.Notify_Form.WM_HOTKEY, New IntPtr(id), IntPtr.Zero)
+        notify.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(notify, New Object() {m})
+    End Sub
+
+    <Fact>
+    Sub PhrasesAreSavedAndLoadedAgainByChoosingTheCategory()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 WhenDialog("Text_Form", Sub(dialog)
+                                             Dim t = CType(dialog, 烂笔头.Text_Form)
+                                             For Each category As String In {"问候", "工作"}
+                                                 t.ComboBox1.Text = category
+                                                 t.Rich_O1.Text = category & "一"
+                                                 t.Rich_O2.Text = category & "二"
+                                                 t.Rich_O3.Text = category & "三"
+                                                 t.Button_Save.PerformClick()
+                                             Next
+                                             t.ComboBox1.SelectedIndex = t.ComboBox1.Items.IndexOf("问候")
+                                             t.Button_Close.PerformClick()
+                                         End Sub)
+                 main.设置常用短语MenuItem.PerformClick()
+                 Assert.Equal({"问候二", "工作二"}, Query("SELECT 短语2 FROM 短语").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+                 Assert.Equal("问候三", Forms.Text_Form.Rich_O3.Text)
+                 Assert.Equal("0", GetSetting("MyNote", "Text_Form", "Text_Class"))
+                 main = StartProgram(fresh:=False)
+                 Assert.Equal("问候一", Forms.Text_Form.Rich_O1.Text)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub CtrlOneSendsTheFirstPhraseThroughTheClipboard()
+        OnUI(Sub()
+                 StartProgram()
+                 Forms.Text_Form.Rich_O1.Text = "常用短语一"
+                 Assert.False(Forms.Text_Form.Radio_VK.Checked)
+                 HotKey(2)
+                 Assert.Equal("常用短语一", Clipboard.GetText())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub F4BringsTheHiddenWindowBack()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 Forms.Notify_Form.Notify_隐藏窗口.PerformClick()
+                 Assert.False(main.Visible)
+                 HotKey(1)
+                 Assert.True(main.Visible)
+                 Assert.False(Forms.Notify_Form.Notify_隐藏窗口.Checked)
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub TextFilesBecomeChildNotesWithTheirTexts()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 main.AddNode("烂笔头", "书库", True, "", 0, 1)
+                 main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "书库")
+                 Dim a As String = Path.Combine(ProgramDir, "第一篇.txt")
+                 Dim b As String = Path.Combine(ProgramDir, "second.txt")
+                 File.WriteAllText(a, "他说""好""")
+                 File.WriteAllText(b, "two")
+                 Forms.MulitText_Form.Show()
+                 Forms.MulitText_Form.ListBox1.Items.AddRange({a, b})
+                 Forms.MulitText_Form.Button_OK.PerformClick()
+                 Dim notes = Query("SELECT 节点, 文本, 格式 FROM 记录 WHERE 目录='1' ORDER BY 编号").Rows.Cast(Of DataRow).ToList()
+                 Assert.Equal({"第一篇", "second"}, notes.Select(Function(r) r(0)))
+                 Assert.Equal({"他说双引号好双引号", "two"}, notes.Select(Function(r) r(1)))
+                 Assert.True(CBool(notes(0)(2)))
+                 Assert.Equal(2, main.Dir_TreeView.SelectedNode.Nodes.Count)
+             End Sub)
+    End Sub
+
+End Class
