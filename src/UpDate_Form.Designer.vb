@@ -87,6 +87,7 @@ Partial Class UpDate_Form
         '
         Me.Label_Link.Location = New System.Drawing.Point(80, 178)
         Me.Label_Link.Name = "Label_Link"
+        Me.Label_Link.UseMnemonic = False
         Me.Label_Link.Size = New System.Drawing.Size(200, 40)
         Me.Label_Link.TabIndex = 3
         '
