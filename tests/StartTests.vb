@@ -13,4 +13,20 @@ Public Class StartTests
              End Sub)
     End Sub
 
+    <Fact>
+    Sub ClosingHidesTheWindowAndTheTrayIconShowsItAgain()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 main.Close()
+                 Assert.False(main.Visible)
+                 Assert.False(main.IsDisposed)
+                 Dim click As New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0)
+                 Raise(Forms.Notify_Form, "NotifyIcon_Key_MouseClick", Forms.Notify_Form.NotifyIcon_Key, click)
+                 Assert.True(main.Visible)
+                 Raise(Forms.Notify_Form, "NotifyIcon_Key_MouseClick", Forms.Notify_Form.NotifyIcon_Key, click)
+                 Assert.False(main.Visible)
+                 Assert.True(Forms.Notify_Form.Notify_隐藏窗口.Checked)
+             End Sub)
+    End Sub
+
 End Class

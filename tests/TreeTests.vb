@@ -64,6 +64,35 @@ Public Class TreeTests
                  main.保存SToolStripButton.PerformClick()
                  Assert.Equal("二改", Query("SELECT 文本 FROM 记录 WHERE 节点='乙'").Rows(0)(0))
                  Assert.Equal("已保存！", main.RichTextStatu.Text)
+                 main.ConText.Text = "二自动"
+                 Assert.True(main.AutoSave_Timer.Enabled)
+                 Raise(main, "AutoSave_Timer_Tick", main.AutoSave_Timer, EventArgs.Empty)
+                 Assert.Equal("二自动", Query("SELECT 文本 FROM 记录 WHERE 节点='乙'").Rows(0)(0))
+                 Assert.Equal("自动保存！", main.RichTextStatu.Text)
+                 main.ConText.Text = "二隐藏"
+                 main.Close()
+                 Assert.Equal("二隐藏", Query("SELECT 文本 FROM 记录 WHERE 节点='乙'").Rows(0)(0))
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub StatusBarStepsThroughTheTree()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 main.AddNode("烂笔头", "A", True, "", 0, 1)
+                 main.AddNode("1", "A1", True, "", 2, 5)
+                 main.AddNode("烂笔头", "B", True, "", 2, 5)
+                 Child(main.Dir_TreeView.Nodes(0), "A")
+                 main.Dir_TreeView.SelectedNode = main.Dir_TreeView.Nodes(0)
+                 main.NodeNex.PerformClick()
+                 Assert.Equal("A", main.Dir_TreeView.SelectedNode.Text)
+                 main.NodeExp.PerformClick()
+                 main.NodeNex.PerformClick()
+                 Assert.Equal("A1", main.Dir_TreeView.SelectedNode.Text)
+                 main.NodeNex.PerformClick()
+                 Assert.Equal("B", main.Dir_TreeView.SelectedNode.Text)
+                 main.NodePre.PerformClick()
+                 Assert.Equal("A1", main.Dir_TreeView.SelectedNode.Text)
              End Sub)
     End Sub
 
