@@ -1,13 +1,15 @@
-' Stand-in for two members of Mono's System.Windows.Forms.RichTextBox that are seen to fail here
-' (Mono 6.8): Rtf's getter and SaveFile(path). Mono's RTF writer puts a character above U+007F
+' Stand-in for the members of Mono's System.Windows.Forms.RichTextBox that are seen to fail here
+' (Mono 6.8): Rtf, SaveFile(path) and setting Text. Mono's RTF writer puts a character above U+007F
 ' out as \' and its code in hex, so 格 (U+683C) becomes \'683C, which every reader, Mono's own
 ' too, takes as the byte 68 and the text "3C". In a run of text that also holds \, { or }, it
 ' escapes those only within as many characters of its output as the run is long, so the
-' backslash of a \' escape gets doubled and a later \, { or } is left bare (a lone } even ends
-' the document). Every Chinese note that went through Rtf or SaveFile came back garbled. Here
-' each run of text in Mono's RTF is found again with the box's own text and written anew, a
-' character above U+007F as \uN? (N its signed 16-bit code, which Mono's reader takes back);
-' the rest of Mono's RTF is kept. The setter and LoadFile are Mono's: its reader is right.
+' backslash of a \' escape gets doubled and a later \, { or } is left bare (and lost on reading,
+' even in ASCII text: "f{x}" comes back as "f{x"). Every Chinese note that went through Rtf or
+' SaveFile came back garbled. Here each run of text in Mono's RTF is found again with the box's
+' own text and written anew, a character above U+007F as \uN? (N its signed 16-bit code, which
+' Mono's reader takes back); the rest of Mono's RTF is kept. The setter and LoadFile are Mono's:
+' its reader gets the text right, but it takes each \u as a piece of its own and, as with any
+' piece of one character, may give it the formatting of the character before it.
 Imports System.Text
 
 Public Class UnicodeRichTextBox
@@ -17,12 +19,33 @@ Public Class UnicodeRichTextBox
     Private Const Generator As String = "{\*\generator Mono RichTextBox;}"
     Private Shared ReadOnly Reserved As Char() = {"\"c, "{"c, "}"c}
 
+    ''' <summary>The quotes that RTF writes as control words, and their codes.</summary>
+    Private Shared ReadOnly Quotes As New Dictionary(Of String, Integer) From {{"lquote", 8216}, {"rquote", 8217}, {"ldblquote", 8220}, {"rdblquote", 8221}}
+
+    ''' <summary>
+    ''' Curly quotes are written as \lquote, \rquote, \ldblquote and \rdblquote, as RTF on Windows
+    ''' has them; Mono's reader drops these words, so the setter gives it \uN? instead.
+    ''' </summary>
     Public Shadows Property Rtf As String
         Get
-            Return Repair(MyBase.Rtf, MyBase.Text)
+            Return RegularExpressions.Regex.Replace(Repair(MyBase.Rtf, MyBase.Text), "\\u(8216|8217|8220|8221)\?( |[0-9A-Za-z])?",
+                Function(m) "\" & Quotes.First(Function(q) q.Value = CInt(m.Groups(1).Value)).Key & If(m.Groups(2).Success, " " & m.Groups(2).Value, ""))
         End Get
         Set(ByVal value As String)
-            MyBase.Rtf = value
+            MyBase.Rtf = RegularExpressions.Regex.Replace(value, "\\(lquote|rquote|ldblquote|rdblquote) ?", Function(m) "\u" & Quotes(m.Groups(1).Value) & "?")
+        End Set
+    End Property
+
+    ''' <summary>
+    ''' As on Windows, a line break in the box is LF alone: Mono's keeps the CR of a CR LF given to
+    ''' Text (a text file read in), which then doubles on saving.
+    ''' </summary>
+    Public Overrides Property Text As String
+        Get
+            Return MyBase.Text
+        End Get
+        Set(ByVal value As String)
+            MyBase.Text = If(value, "").Replace(vbCrLf, vbLf).Replace(vbCr, vbLf)
         End Set
     End Property
 
