@@ -14,7 +14,7 @@ Public Class StartTests
     End Sub
 
     <Fact>
-    Sub ClosingHidesTheWindowAndTheTrayIconShowsItAgain()
+    Sub ClosingHidesTheWindowAndTheTrayIconShowsItAgainOrHelp()
         OnUI(Sub()
                  Dim main = StartProgram()
                  main.Close()
@@ -26,6 +26,13 @@ Public Class StartTests
                  Raise(Forms.Notify_Form, "NotifyIcon_Key_MouseClick", Forms.Notify_Form.NotifyIcon_Key, click)
                  Assert.False(main.Visible)
                  Assert.True(Forms.Notify_Form.Notify_隐藏窗口.Checked)
+                 Dim help As Form = Nothing
+                 WhenDialog("Help_Form", Sub(dialog)
+                                             help = dialog
+                                             dialog.Close()
+                                         End Sub)
+                 Forms.Notify_Form.Notify_联系作者.PerformClick()
+                 Assert.NotNull(help)
              End Sub)
     End Sub
 
