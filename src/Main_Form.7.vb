@@ -229,7 +229,7 @@ Partial Public Class Main_Form
                     Dim PI As Image = Image.FromStream(New MemoryStream(ImageBytes, True), True)
                     ' The files are named after the node text plus the row index, for example
                     ' Name0.jpg, Name1.jpg. A file with the same name is replaced.
-                    PI.Save(NPath & "\" & Dir_TreeView.SelectedNode.Text & i & ".jpg")
+                    PI.Save(Path.Combine(NPath, Dir_TreeView.SelectedNode.Text & i & ".jpg"))
                 Next
                 ProgressBar_Con.Value = 0
                 RichTextStatu.Visible = True
