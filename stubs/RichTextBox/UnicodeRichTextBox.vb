@@ -64,8 +64,8 @@ Public Class UnicodeRichTextBox
     ''' ambiguous (a bare \ may be followed by a control word), the runs are searched depth first:
     ''' each step is a piece of the text's line that Mono writes as what comes next (MonoForm), the
     ''' shortest first; a step that leads nowhere is remembered and a longer one tried. Any way
-    ''' through gives the text back. RTF that is not Mono's is given back as it is; when no way
-    ''' through is found, only the \' escapes are replaced (Escapes).
+    ''' through gives the text back. RTF that is not Mono's, or with no way through, is given back
+    ''' as it is.
     ''' </summary>
     Private Shared Function Repair(ByVal rtf As String, ByVal text As String) As String
         Dim start As Integer = rtf.IndexOf(Generator, StringComparison.Ordinal)
@@ -89,7 +89,7 @@ Public Class UnicodeRichTextBox
                 If Not dead.Contains(CLng(i) << 32 Or (s(1) + length)) Then steps.Add(New Integer() {i, s(1) + length, 0, 0})
             End If
         Loop
-        If steps.Count = 0 Then Return Escapes(rtf, text)
+        If steps.Count = 0 Then Return rtf
 
         Dim result As New StringBuilder(rtf, 0, start, rtf.Length + 16)
         Dim j As Integer = start
@@ -163,38 +163,6 @@ Public Class UnicodeRichTextBox
             length += 1
         Loop
         Return 0
-    End Function
-
-    ''' <summary>
-    ''' Mono's RTF with each \' escape of its body that stands for a character above U+007F written
-    ''' as \uN?: the k-th \' escape (\\ pairs skipped) is the k-th such character of the text, whose
-    ''' code tells how many hex digits follow.
-    ''' </summary>
-    Private Shared Function Escapes(ByVal rtf As String, ByVal text As String) As String
-        Dim i As Integer = rtf.IndexOf(Generator, StringComparison.Ordinal) + Generator.Length
-        Dim result As New StringBuilder(rtf, 0, i, rtf.Length + 16)
-        Dim p As Integer = 0
-        Do While i < rtf.Length
-            If rtf(i) = "\"c AndAlso i + 1 < rtf.Length Then
-                If rtf(i + 1) = "'"c Then
-                    Do While p < text.Length AndAlso Convert.ToInt32(text(p)) < 128
-                        p += 1
-                    Loop
-                    If p < text.Length AndAlso Follows(rtf, i, MonoForm(text(p))) Then
-                        i += MonoForm(text(p)).Length
-                        AppendRun(result, text(p))
-                        p += 1
-                        Continue Do
-                    End If
-                End If
-                result.Append(rtf, i, 2)
-                i += 2
-            Else
-                result.Append(rtf(i))
-                i += 1
-            End If
-        Loop
-        Return result.ToString()
     End Function
 
     ''' <summary>What Mono's writer puts out for a run of text (RichTextBox.EmitRTFText).</summary>
