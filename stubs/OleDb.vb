@@ -51,8 +51,9 @@ Namespace Global.System.Data.OleDb
             End If
         End Sub
 
+        ''' <summary>The password kept in the file; "" when none was ever set (no MSysPassword).</summary>
         Friend Function StoredPassword() As String
-            Using cmd As New SqliteCommand("SELECT Password FROM MSysPassword WHERE EXISTS (SELECT 1 FROM sqlite_master WHERE name='MSysPassword')", Sqlite)
+            Using cmd As New SqliteCommand("SELECT Password FROM MSysPassword", Sqlite)
                 Try
                     Return If(cmd.ExecuteScalar(), "").ToString()
                 Catch ex As SqliteException
