@@ -1,5 +1,5 @@
 ' Stand-in for the members of Mono's System.Windows.Forms.RichTextBox that are seen to fail here
-' (Mono 6.8): Rtf, SaveFile(path) and setting Text. Mono's RTF writer puts a character above U+007F
+' (Mono 6.8): Rtf, SaveFile(path), LoadFile(path), EnableAutoDragDrop and setting Text. Mono's RTF writer puts a character above U+007F
 ' out as \' and its code in hex, so 格 (U+683C) becomes \'683C, which every reader, Mono's own
 ' too, takes as the byte 68 and the text "3C". In a run of text that also holds \, { or }, it
 ' escapes those only within as many characters of its output as the run is long, so the
@@ -7,9 +7,9 @@
 ' even in ASCII text: "f{x}" comes back as "f{x"). Every Chinese note that went through Rtf or
 ' SaveFile came back garbled. Here each run of text in Mono's RTF is found again with the box's
 ' own text and written anew, a character above U+007F as \uN? (N its signed 16-bit code, which
-' Mono's reader takes back); the rest of Mono's RTF is kept. The setter and LoadFile are Mono's:
-' its reader gets the text right, but it takes each \u as a piece of its own and, as with any
-' piece of one character, may give it the formatting of the character before it.
+' Mono's reader takes back); the rest of Mono's RTF is kept. The reader is Mono's: it gets the
+' text right, but it takes each \u as a piece of its own and, as with any piece of one character,
+' may give it the formatting of the character before it.
 Imports System.Text
 
 Public Class UnicodeRichTextBox
@@ -32,9 +32,59 @@ Public Class UnicodeRichTextBox
                 Function(m) "\" & Quotes.First(Function(q) q.Value = CInt(m.Groups(1).Value)).Key & If(m.Groups(2).Success, " " & m.Groups(2).Value, ""))
         End Get
         Set(ByVal value As String)
-            MyBase.Rtf = RegularExpressions.Regex.Replace(value, "\\(lquote|rquote|ldblquote|rdblquote) ?", Function(m) "\u" & Quotes(m.Groups(1).Value) & "?")
+            value = RegularExpressions.Regex.Replace(value, "\\(lquote|rquote|ldblquote|rdblquote) ?", Function(m) "\u" & Quotes(m.Groups(1).Value) & "?")
+            ' The last \par of a document (Mono's and .NET's writers both end with one) closes its
+            ' last paragraph; Mono's reader would make a line of it.
+            MyBase.Rtf = RegularExpressions.Regex.Replace(value, "(?<=(^|[^\\])(\\\\)*)\\par(?=[\s}\x00]*$)", "")
+            ' As on .NET; Mono's setter raises no TextChanged.
+            OnTextChanged(EventArgs.Empty)
         End Set
     End Property
+
+    ''' <summary>
+    ''' Reads an RTF file through Rtf, as .NET's LoadFile raises TextChanged (Mono's does not). Mono's
+    ''' reader takes each \'hh as a Latin-1 character, so the \'hh bytes of the document's code page
+    ''' (\ansicpg, 936 for Chinese; a double-byte character's second byte may be written plain) are
+    ''' given to it as the characters they encode.
+    ''' </summary>
+    Public Shadows Sub LoadFile(ByVal path As String)
+        Dim value As String = IO.File.ReadAllText(path, Encoding.GetEncoding(28591))
+        Dim codePage As RegularExpressions.Match = RegularExpressions.Regex.Match(value, "\\ansicpg(\d+)")
+        If codePage.Success Then
+            Dim document As Encoding = Encoding.GetEncoding(CInt(codePage.Groups(1).Value))
+            value = RegularExpressions.Regex.Replace(value, "(\\'([0-9a-fA-F]{2})([!-~](?<![\\{}]))?)+",
+                Function(m)
+                    Dim bytes As New List(Of Byte)
+                    For Each pair As RegularExpressions.Capture In m.Groups(1).Captures
+                        bytes.Add(Convert.ToByte(pair.Value.Substring(2, 2), 16))
+                        If pair.Length > 4 Then bytes.Add(Convert.ToByte(pair.Value(4)))
+                    Next
+                    Dim run As New StringBuilder
+                    AppendRun(run, document.GetString(bytes.ToArray()))
+                    Return run.ToString()
+                End Function)
+        End If
+        Rtf = value
+    End Sub
+
+    ''' <summary>
+    ''' As on .NET, where the box then takes drops itself; Mono's does nothing. Here it takes a
+    ''' dropped file, which goes to the DragDrop handlers.
+    ''' </summary>
+    Public Shadows Property EnableAutoDragDrop As Boolean
+        Get
+            Return MyBase.EnableAutoDragDrop
+        End Get
+        Set(ByVal value As Boolean)
+            MyBase.EnableAutoDragDrop = value
+            AllowDrop = value
+        End Set
+    End Property
+
+    Protected Overrides Sub OnDragEnter(ByVal drgevent As DragEventArgs)
+        If EnableAutoDragDrop AndAlso drgevent.Data.GetDataPresent(DataFormats.FileDrop) Then drgevent.Effect = DragDropEffects.Copy
+        MyBase.OnDragEnter(drgevent)
+    End Sub
 
     ''' <summary>
     ''' As on Windows, a line break in the box is LF alone: Mono's keeps the CR of a CR LF given to
