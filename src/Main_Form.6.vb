@@ -12,7 +12,7 @@ Partial Public Class Main_Form
             Dim ExtName As String = Path.GetExtension(FileName).ToLower
             If ExtName = ".rtf" Then
                 ConText.LoadFile(FileName)
-            ElseIf InStr(".bmp.jpg.png.gif", ExtName) Then
+            ElseIf {".bmp", ".jpg", ".png", ".gif"}.Contains(ExtName) Then
                 Try
                     Dim OpenImage As Image = Image.FromFile(FileName)
                     ' The image reaches the RichTextBox through the clipboard. The clipboard is

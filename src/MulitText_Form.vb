@@ -24,9 +24,11 @@ Public Class MulitText_Form
             Label1.Text = Files_Name
             Me.Refresh() '窗体刷新
         Next
-        ' A node with no children gets a "NULL" child so that it can be expanded.
+        ' A node with no children gets a "NULL" child so that it can be expanded. It may still be
+        ' marked expanded (its list opened empty), so it is collapsed first.
         If Main_Form.Dir_TreeView.SelectedNode.Nodes.Count = 0 Then '在添加子节点时需要检查子节点的状态，如果是折叠则展开
             Main_Form.Dir_TreeView.SelectedNode.Nodes.Add("NULL")
+            Main_Form.Dir_TreeView.SelectedNode.Collapse()
             Main_Form.Dir_TreeView.SelectedNode.Expand()
         Else
             ' Expand does nothing on a node that is already expanded, so it is collapsed first.

@@ -86,9 +86,9 @@ Public Class EditTests
                  Dim main = StartProgram()
                  main.ConText.Text = "你好，世界。（一）《二》？！"
                  main.中英标点转换MenuItem.PerformClick()
-                 Assert.Equal("你好,世界.(一)<二>?!", main.ConText.Text.TrimEnd())
+                 Assert.Equal("你好,世界.(一)<二>?!", main.ConText.Text)
                  main.英中标点转换MenuItem.PerformClick()
-                 Assert.Equal("你好，世界。（一）《二》？！", main.ConText.Text.TrimEnd())
+                 Assert.Equal("你好，世界。（一）《二》？！", main.ConText.Text)
                  ' Curly double quotes are turned straight in the RTF (\ldblquote, \rdblquote).
                  main.ConText.Text = "说" & ChrW(&H201C) & "好" & ChrW(&H201D)
                  main.中英标点转换MenuItem.PerformClick()
@@ -160,13 +160,30 @@ Public Class EditTests
                  Dim main = StartProgram()
                  Dim rtf As String = Path.Combine(ProgramDir, "打开.rtf")
                  File.WriteAllText(rtf, BoldRtf, Encoding.ASCII)
+                 main.RichText = False
                  main.OpenFile(rtf)
-                 Assert.Equal("粗体字", main.ConText.Text.TrimEnd())
+                 Assert.Equal("粗体字", main.ConText.Text)
+                 Assert.True(main.RichText)
                  main.ConText.Select(0, 2)
                  Assert.True(main.ConText.SelectionFont.Bold)
+                 ' RTF from Chinese Windows: bytes of code page 936 and quote words.
+                 File.WriteAllText(rtf, "{\rtf1\ansi\ansicpg936{\fonttbl{\f0 \'cb\'ce\'cc\'e5;}}\f0 \ldblquote\'c4\'e3\'ba\'c3\rdblquote\par" & vbCrLf & "}", Encoding.ASCII)
+                 main.OpenFile(rtf)
+                 Assert.Equal(ChrW(&H201C) & "你好" & ChrW(&H201D), main.ConText.Text)
                  Dim txt As String = Path.Combine(ProgramDir, "打开.txt")
                  File.WriteAllText(txt, "第一行" & vbCrLf & "第二行", Encoding.Default)
                  main.OpenFile(txt)
+                 Assert.Equal("第一行" & vbLf & "第二行", main.ConText.Text)
+                 File.WriteAllText(txt.Replace(".txt", ""), "没有扩展名", Encoding.Default)
+                 main.OpenFile(txt.Replace(".txt", ""))
+                 Assert.Equal("没有扩展名", main.ConText.Text)
+                 ' A file dropped on the editor is taken and opened.
+                 Dim drop As New DragEventArgs(New DataObject(DataFormats.FileDrop, {txt}), 0, 0, 0, DragDropEffects.Copy Or DragDropEffects.Move, DragDropEffects.None)
+                 Dim dragStep = Sub(stage As String) main.ConText.GetType().GetMethod(stage, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(main.ConText, {drop})
+                 dragStep("OnDragEnter")
+                 Assert.True(main.ConText.AllowDrop)
+                 Assert.Equal(DragDropEffects.Copy, drop.Effect)
+                 dragStep("OnDragDrop")
                  Assert.Equal("第一行" & vbLf & "第二行", main.ConText.Text)
              End Sub)
     End Sub

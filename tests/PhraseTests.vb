@@ -64,6 +64,8 @@ Public Class PhraseTests
                  Dim main = StartProgram()
                  main.AddNode("烂笔头", "书库", True, "", 0, 1)
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "书库")
+                 ' Its child list opened empty first.
+                 main.Dir_TreeView.SelectedNode.Expand()
                  Dim a As String = Path.Combine(ProgramDir, "第一篇.txt")
                  Dim b As String = Path.Combine(ProgramDir, "second.txt")
                  File.WriteAllText(a, "他说""好""")

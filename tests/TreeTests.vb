@@ -163,15 +163,19 @@ Public Class TreeTests
                  Dim main = StartProgram()
                  main.AddNode("烂笔头", "书", True, "第1章 起" & vbLf & "a" & vbLf & "b" & vbLf & "c" & vbLf & "d" & vbLf & "e" & vbLf & "第2章 承" & vbLf & "f" & vbLf & "g", 0, 1)
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "书")
+                 ' Its child list opened empty first.
+                 main.Dir_TreeView.SelectedNode.Expand()
                  Forms.Cut_Form.Show()
                  Forms.Cut_Form.TextBox_KeyWord.Text = "章"
                  Forms.Cut_Form.Button_WOK.PerformClick()
                  Assert.Equal({"第1章 起", "第2章 承"}, Query("SELECT 节点 FROM 记录 WHERE 目录='1'").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+                 Assert.Equal({"第1章 起", "第2章 承"}, main.Dir_TreeView.SelectedNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                  Assert.Equal("第2章 承" & vbLf & "f" & vbLf & "g", Query("SELECT 文本 FROM 记录 WHERE 节点='第2章 承'").Rows(0)(0))
 
                  main.AddNode("烂笔头", "段", True, "abcdefghij", 0, 1)
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "段")
                  Dim id As String = main.Dir_TreeView.SelectedNode.Name
+                 main.Dir_TreeView.SelectedNode.Expand()
                  Forms.Cut_Form.Show()
                  Forms.Cut_Form.TabControl1.SelectedIndex = 1
                  Forms.Cut_Form.TextBox_Num.Text = "4"
@@ -179,6 +183,7 @@ Public Class TreeTests
                  Dim pieces = Query("SELECT 节点, 文本 FROM 记录 WHERE 目录=? ORDER BY 编号", id).Rows.Cast(Of DataRow)
                  Assert.Equal({"段1", "段2", "段3"}, pieces.Select(Function(r) r(0)))
                  Assert.Equal({"abcd", "efgh", "ij"}, pieces.Select(Function(r) r(1)))
+                 Assert.Equal({"段1", "段2", "段3"}, main.Dir_TreeView.SelectedNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
              End Sub)
     End Sub
 
