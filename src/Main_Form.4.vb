@@ -149,9 +149,9 @@ Partial Public Class Main_Form
                     If IsRtf Then
                         ' The title (column 1) is appended, so a match in either the body or the
                         ' title counts.
-                        RowStr = DataSet.Tables(0).Rows(Count)(3) & DataSet.Tables(0).Rows(Count)(1)
+                        RowStr = DataSet.Tables(0).Rows(Count)(3).ToString.Replace("双引号", """") & DataSet.Tables(0).Rows(Count)(1)
                     Else
-                        RichText.Rtf = DataSet.Tables(0).Rows(Count)(3)
+                        RichText.Rtf = DataSet.Tables(0).Rows(Count)(3).ToString.Replace("双引号", """")
                         RowStr = RichText.Text & DataSet.Tables(0).Rows(Count)(1)
                     End If
                     ' Both sides are lower-cased, so the match ignores case.
@@ -322,9 +322,10 @@ Partial Public Class Main_Form
                 MsgBox("读书签出错" & vbNewLine & "信息：" & ex.Message, , "读取")
             End Try
             Try
-                ' A category's 节点 is set to its own 编号 (for example 12 becomes '12'), so bookmarks
-                ' filed under it can store that value in 目录.
-                SqlStr = "UPDATE 书签 SET 节点= '" & Index & "' WHERE 编号 = " & Index
+                ' A category's 节点 is its own 编号 with a C before it (for example 12 becomes 'C12'),
+                ' so bookmarks filed under it can store that value in 目录, and it never equals the
+                ' note id that a bookmark keeps in 节点.
+                SqlStr = "UPDATE 书签 SET 节点= 'C" & Index & "' WHERE 编号 = " & Index
                 OleDbConnection = New OleDb.OleDbConnection(AccessConnectionString)
                 OleDbConnection.Open()
                 OleDbCommand = New OleDb.OleDbCommand(SqlStr, OleDbConnection)

@@ -5,23 +5,29 @@ Public Class SearchBookmarkTests
     Sub SearchListsNotesWhoseTitleOrTextHoldsTheWordInAnyCase()
         OnUI(Sub()
                  Dim main = StartProgram()
-                 main.AddNode("烂笔头", "Apple pie", True, "sweet", 2, 5)
-                 Dim rtf As New RichTextBox With {.Text = "I like APPLES"}
-                 main.AddNode("烂笔头", "水果", False, rtf.Rtf, 2, 5)
+                 main.AddNode("烂笔头", "Apple pie", True, "双引号sweet双引号", 2, 5)
+                 Dim rtf As New RichTextBox With {.Text = "I like ""APPLES"""}
+                 main.AddNode("烂笔头", "水果", False, rtf.Rtf.Replace("""", "双引号"), 2, 5)
                  main.AddNode("烂笔头", "其他", True, "nothing", 2, 5)
                  Child(main.Dir_TreeView.Nodes(0), "水果")
                  main.TabControl1.SelectedIndex = 1
                  Dim box = main.Controls.Find("TextBox_FindText", True)(0)
-                 box.Text = "apple"
-                 Raise(main, "TextBox_FindText_KeyPress", box, New KeyPressEventArgs(ChrW(13)))
-                 Dim found = main.Search_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).ToList()
+                 Dim search = Function(words As String)
+                                  box.Text = words
+                                  Raise(main, "TextBox_FindText_KeyPress", box, New KeyPressEventArgs(ChrW(13)))
+                                  Return main.Search_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).ToList()
+                              End Function
+                 Dim found = search("apple")
                  Assert.Equal({"Apple pie", "水果"}, found.Select(Function(n) n.Text))
                  Assert.Equal("共发现2项", main.Status_CurNode.Text)
                  main.Search_TreeView.SelectedNode = found(1)
-                 Assert.Equal("I like APPLES", main.ConText.Text.TrimEnd())
+                 Assert.Equal("I like ""APPLES""", main.ConText.Text)
                  Raise(main, "Search_TreeView_NodeMouseDoubleClick", main.Search_TreeView, New TreeNodeMouseClickEventArgs(found(1), MouseButtons.Left, 2, 0, 0))
                  Assert.Equal(0, main.TabControl1.SelectedIndex)
                  Assert.Equal("水果", main.Dir_TreeView.SelectedNode.Text)
+                 ' A quote is stored as the word 双引号, and searched for as the quote it stands for.
+                 Assert.Empty(search("引号"))
+                 Assert.Equal({"Apple pie", "水果"}, search("""").Select(Function(n) n.Text))
              End Sub)
     End Sub
 
@@ -50,6 +56,11 @@ Public Class SearchBookmarkTests
                  Assert.Equal("笔记", main.Dir_TreeView.SelectedNode.Text)
                  Assert.Equal(0, main.TabControl1.SelectedIndex)
 
+                 ' The bookmark of note 1 goes alone: category 1 and its row stay.
+                 main.Mark_TreeView.SelectedNode = mark
+                 AnswerMessage(DialogResult.OK)
+                 main.删除书签MenuItem.PerformClick()
+                 Assert.Equal({"读书"}, Query("SELECT 名称 FROM 书签").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
                  main.Mark_TreeView.SelectedNode = category
                  AnswerMessage(DialogResult.OK)
                  main.删除书签MenuItem.PerformClick()
