@@ -54,6 +54,7 @@ Partial Public Class Main_Form
         PicIndex = 0
         PicID = 0
         PicCStr = ""
+        IntroShown = False
         Try
             Dim sqlC As String = "SELECT * FROM 记录 WHERE 编号=?"
             Dim AccessConn As New OleDbConnection(AccessConnectionString)

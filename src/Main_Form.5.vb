@@ -420,7 +420,7 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub ConText_TextChanged(sender As Object, e As EventArgs) Handles ConText.TextChanged
-        If TabControl1.SelectedIndex = 0 Then RichText = True
+        If TabControl1.SelectedIndex = 0 And Not IntroShown Then RichText = True
         If 清除格式_ToolStrip.Checked Then
             ' In plain mode the limit counts visible characters. In rich mode it counts RTF
             ' markup, which is usually far longer than the text.

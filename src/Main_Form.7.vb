@@ -56,6 +56,8 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub PictureNode_Click(sender As System.Object, e As System.EventArgs) Handles PictureNode.Click
+        ' Browsing by thirds is for the left button; a right click only opens the picture menu.
+        If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
         Dim NodePath As String = Dir_TreeView.SelectedNode.Name
         ' The cursor is compared by reference with the shared Cursors instances that MouseMove
         ' assigns, so the pointer's position picks the browse direction.

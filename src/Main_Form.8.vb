@@ -227,6 +227,9 @@ Partial Public Class Main_Form
             Comm.Parameters.AddWithValue("@介绍", ConText.Text)
             Comm.ExecuteNonQuery()
             Conn.Close()
+            ' The editor's text is now the description, not the note's text to save.
+            RichText = False
+            IntroShown = True
         Catch ex As Exception
             ' sender is Object, so .Text is late-bound and the menu item's caption becomes the
             ' title.
@@ -265,8 +268,9 @@ Partial Public Class Main_Form
             If Intro.Tables(0).Rows.Count = 0 Then Exit Sub '图片未找到
             ' The fourth column is read by position, so changing the table's column order changes
             ' what is shown.
+            IntroShown = True
             ConText.Text = Intro.Tables(0).Rows(0).Item(3).ToString
-            ' The description is plain text, so the content is flagged as not rich text.
+            ' The description is not the note's text, so it is not flagged for saving.
             RichText = False
             Conn.Close()
         Catch ex As Exception

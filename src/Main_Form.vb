@@ -36,6 +36,11 @@ Partial Public Class Main_Form
     Public Remember As String = ""
     Public MarkRemember As String = ""
     Public RichText As System.Boolean
+    ''' <summary>
+    ''' True while the editor shows a picture's description (GetIntro, 保存简介) and not the
+    ''' note's text, so nothing typed is saved as the note's text. ReadNode clears it.
+    ''' </summary>
+    Dim IntroShown As Boolean
     Public AccessDB As String = "Note"
     ''' <summary>
     ''' This begins with a semicolon so that, appended to a connection string, it forms one more

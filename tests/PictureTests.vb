@@ -66,13 +66,27 @@ Public Class PictureTests
         OnUI(Sub()
                  Dim main = StartProgram()
                  NoteWithPictures(main)
+                 Dim note As TreeNode = main.Dir_TreeView.SelectedNode
                  main.ConText.Text = "第一张的说明"
                  main.保存简介SToolStripMenuItem.PerformClick()
                  Assert.Equal("第一张的说明", Query("SELECT 介绍 FROM 图库 ORDER BY 编号").Rows(0)(0))
+                 ' Neither the stored description nor one typed over the shown one is the note's text.
+                 main.Dir_TreeView.SelectedNode = main.Dir_TreeView.Nodes(0)
+                 main.Dir_TreeView.SelectedNode = note
+                 Assert.Equal("第一张的说明", main.ConText.Text)
+                 main.ConText.Text = "改过的说明"
+                 main.保存SToolStripButton.PerformClick()
+                 Assert.Equal("正文", Query("SELECT 文本 FROM 记录").Rows(0)(0))
+                 ' A right click opens the menu: the picture and the typed description stay.
+                 main.PictureNode.Cursor = Cursors.PanWest
+                 Raise(main, "PictureNode_Click", main.PictureNode, New MouseEventArgs(MouseButtons.Right, 1, 1, 1, 0))
+                 Assert.Equal(10, main.PictureNode.Image.Width)
+                 main.保存简介SToolStripMenuItem.PerformClick()
+                 Assert.Equal("改过的说明", Query("SELECT 介绍 FROM 图库 ORDER BY 编号").Rows(0)(0))
                  main.ConText.Text = ""
                  main.查看简介VToolStripMenuItem.Checked = False
                  main.查看简介VToolStripMenuItem.PerformClick()
-                 Assert.Equal("第一张的说明", main.ConText.Text)
+                 Assert.Equal("改过的说明", main.ConText.Text)
              End Sub)
     End Sub
 
