@@ -43,6 +43,8 @@ Partial Public Class Main_Form
             ' The previous database is kept so it can be restored if the new one still cannot be
             ' opened after the password prompt.
             Dim AccessDB_B As String = AccessDB
+            ' Leaving the open note (BeforeSelect) saves an edit into the database it was made in.
+            Dir_TreeView.SelectedNode = Dir_TreeView.Nodes(0)
             AccessDB = Com_DB.Text
             AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + My.Application.Info.DirectoryPath + "\" + AccessDB + ".mdb;Persist Security Info=False"
             Try
@@ -67,11 +69,18 @@ Partial Public Class Main_Form
                 AccessConnectionString = "Provider=Microsoft.Jet.OLEDB.4.0;Data Source=" + My.Application.Info.DirectoryPath + "\" + AccessDB + ".mdb;Persist Security Info=False"
                 Exit Sub
             End Try
+            ' BeforeExpand is what loads the trees from the database just opened. As in Load, a
+            ' placeholder child lets an empty root expand, and each root is collapsed first, as
+            ' Expand does nothing on an expanded node.
             Mark_TreeView.Sort()
+            Mark_TreeView.Nodes(0).Nodes.Add("NULL")
+            Mark_TreeView.Nodes(0).Collapse()
             Mark_TreeView.Nodes(0).Expand()
             Mark_TreeView.SelectedNode = Mark_TreeView.Nodes(0)
             GetMark()
             Dir_TreeView.Sort()
+            Dir_TreeView.Nodes(0).Nodes.Add("NULL")
+            Dir_TreeView.Nodes(0).Collapse()
             Dir_TreeView.Nodes(0).Expand()
             Dir_TreeView.SelectedNode = Dir_TreeView.Nodes(0)
             AddText()
@@ -103,7 +112,8 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub Main_Form_FormClosing(sender As Object, e As FormClosingEventArgs) Handles Me.FormClosing
-        If Set_Form.CheckBox_FormSize.Checked Then SaveReg()
+        ' While remembering is off, only that choice is stored.
+        If Set_Form.CheckBox_FormSize.Checked Then SaveReg() Else SaveSetting("MyNote", "FormSet", "FormSize", False)
         Notify_Form.Notify_隐藏窗口.Checked = True
         保存SToolStripButton_Click(sender, e)
         Me.Visible = False
@@ -230,7 +240,7 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub 退出XToolStripMenuItem_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 退出XToolStripMenuItem.Click
-        If Set_Form.CheckBox_FormSize.Checked Then SaveReg()
+        If Set_Form.CheckBox_FormSize.Checked Then SaveReg() Else SaveSetting("MyNote", "FormSet", "FormSize", False)
         Notify_Form.NotifyIcon_Key.Visible = False
         保存SToolStripButton_Click(sender, e)
         End

@@ -17,12 +17,20 @@ Public Class DatabaseTests
     Sub SwitchingDatabaseShowsItsNotes()
         OnUI(Sub()
                  Dim main = StartProgram()
+                 main.AddNode("烂笔头", "旧笔记", True, "旧", 2, 5)
+                 main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "旧笔记")
+                 main.ConText.Text = "未保存的修改"
                  NewDatabase("工作")
                  QueryDb("工作", "INSERT INTO 记录(节点,格式,文本,目录,图标,标记) VALUES('会议',1,'纪要','烂笔头',2,5)")
+                 QueryDb("工作", "INSERT INTO 书签(目录,名称,节点,图标,标记) VALUES('书签','项目','C1',0,1)")
                  main.GetAllDB()
                  main.Com_DB.SelectedItem = "工作"
                  Assert.Equal("工作", main.AccessDB)
-                 main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "会议")
+                 Assert.Equal({"会议"}, main.Dir_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                 Assert.Equal({"项目"}, main.Mark_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                 ' The edit went into the database it was made in.
+                 Assert.Equal("未保存的修改", Query("SELECT 文本 FROM 记录").Rows(0)(0))
+                 main.Dir_TreeView.SelectedNode = main.Dir_TreeView.Nodes(0).Nodes(0)
                  Assert.Equal("纪要", main.ConText.Text)
              End Sub)
     End Sub

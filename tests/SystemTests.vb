@@ -16,6 +16,13 @@ Public Class SystemTests
                  main = StartProgram(fresh:=False)
                  Assert.Equal(6, Forms.Set_Form.TrackBar1.Value)
                  Assert.False(Forms.Set_Form.CheckBox_AutoSave.Checked)
+                 ' Unticked, remembering stores that choice and nothing else.
+                 Forms.Set_Form.CheckBox_FormSize.Checked = False
+                 Forms.Set_Form.TrackBar1.Value = 2
+                 main.Close()
+                 main = StartProgram(fresh:=False)
+                 Assert.False(Forms.Set_Form.CheckBox_FormSize.Checked)
+                 Assert.Equal(6, Forms.Set_Form.TrackBar1.Value)
              End Sub)
     End Sub
 
