@@ -198,6 +198,11 @@ Partial Public Class Main_Form
         ' Moving needs Ctrl held. Without it the drag starts with no allowed effect, so the drop
         ' is refused.
         If My.Computer.Keyboard.CtrlKeyDown Then
+            ' The node dragged is the one to move. This is a move, not a rename: the label editor
+            ' that Mono opens when the mouse goes down on the selected node is closed again.
+            Dir_TreeView.SelectedNode = e.Item
+            If Dir_TreeView.SelectedNode.IsEditing Then Dir_TreeView.SelectedNode.EndEdit(True)
+            Dir_TreeView.Focus()
             Me.Dir_TreeView.DoDragDrop(Dir_TreeView.SelectedNode, DragDropEffects.Move)
         Else
             Status_CurNode.Text = "按下Ctrl键以拖动！"
@@ -242,7 +247,7 @@ Partial Public Class Main_Form
             newNode = Dir_TreeView.SelectedNode.Clone
             Dim targetIndex As Integer = destinationNode.Index
             destinationNode.Expand()
-            destinationNode.Nodes.Insert(targetIndex, newNode)
+            destinationNode.Nodes.Insert(Math.Min(targetIndex, destinationNode.Nodes.Count), newNode)
 
             Dim NodeID As String = Dir_TreeView.SelectedNode.Name
             Dim NewDir As String = destinationNode.Name      '获得父节点ID

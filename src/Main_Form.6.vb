@@ -363,7 +363,11 @@ Partial Public Class Main_Form
             Dim AccessDataSet As New DataSet
             AccessDataAdapter.Fill(AccessDataSet)    '把数据放入dataset
             AccessConnection.Close()
-            If AccessDataSet.Tables(0).Rows.Count = 0 Then Exit Sub
+            If AccessDataSet.Tables(0).Rows.Count = 0 Then
+                ProgressBar_Con.Visible = False
+                TackPlace.Visible = True
+                Exit Sub
+            End If
             Me.Refresh()
             For Num As Integer = 0 To AccessDataSet.Tables(0).Rows.Count - 1 Step 1
                 ' Maximum comes from the child count in the tree while the loop runs over database

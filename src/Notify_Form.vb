@@ -182,6 +182,8 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         SaveSetting("MyNote", "TreeNode", "MarkSelected", Main_Form.MarkRemember)
         ' The icon is hidden before End so it does not stay in the tray after the process is gone.
         NotifyIcon_Key.Visible = False
+        ' The note being edited is stored, as 文件 > 退出 does.
+        Main_Form.保存SToolStripButton.PerformClick()
         End
     End Sub
 

@@ -34,6 +34,11 @@ Public Class StartTests
                  Forms.Notify_Form.Notify_联系作者.PerformClick()
                  Assert.NotNull(help)
              End Sub)
+        ' 退出程序 ends the process: a helper of its own leaves through it, after typing into a note.
+        OnUI(Sub() StartProgram().AddNode("烂笔头", "笔记", True, "旧", 2, 5))
+        Dim helper = Process.Start(New ProcessStartInfo("mono", "TrayExit.exe 托盘退出前写的") With {.WorkingDirectory = ProgramDir, .UseShellExecute = False})
+        Assert.True(helper.WaitForExit(60000))
+        Assert.Equal("托盘退出前写的", Query("SELECT 文本 FROM 记录").Rows(0)(0))
     End Sub
 
 End Class

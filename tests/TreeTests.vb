@@ -134,11 +134,19 @@ Public Class TreeTests
     Sub MoveGivesTheNoteANewParent()
         OnUI(Sub()
                  Dim main = StartProgram()
-                 main.AddNode("烂笔头", "目标", True, "", 0, 1)
-                 main.AddNode("烂笔头", "笔记", True, "", 2, 5)
-                 main.NodeMove("2", "1")
-                 Assert.NotNull(Child(Child(main.Dir_TreeView.Nodes(0), "目标"), "笔记"))
-                 Assert.Null(Child(main.Dir_TreeView.Nodes(0), "笔记"))
+                 main.AddNode("烂笔头", "a笔记", True, "", 2, 5)
+                 main.AddNode("1", "附注", True, "", 2, 5)
+                 main.AddNode("烂笔头", "b目标", True, "", 0, 1)
+                 Child(main.Dir_TreeView.Nodes(0), "a笔记")
+                 ' Dropped on the second node, which has fewer children than its own index.
+                 Dim target As TreeNode = main.Dir_TreeView.Nodes(0).Nodes(1)
+                 Dim note As TreeNode = main.Dir_TreeView.Nodes(0).Nodes(0)
+                 main.Dir_TreeView.SelectedNode = note
+                 Dim at As Point = main.Dir_TreeView.PointToScreen(target.Bounds.Location + New Size(2, 2))
+                 Raise(main, "TreeView1_DragDrop", main.Dir_TreeView, New DragEventArgs(New DataObject(note), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move))
+                 Assert.Equal(target.Name, Query("SELECT 目录 FROM 记录 WHERE 编号=?", CInt(note.Name)).Rows(0)(0))
+                 Assert.Equal({target.Text}, main.Dir_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                 Assert.NotNull(Child(Child(target, note.Text), "附注"))
              End Sub)
     End Sub
 
@@ -153,7 +161,12 @@ Public Class TreeTests
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "合集")
                  main.Dir_TreeView.SelectedNode.Expand()
                  main.合并子级EN.PerformClick()
-                 Assert.Equal(vbLf & "一" & vbLf & "甲文" & vbLf & "二" & vbLf & "乙文", main.ConText.Text.TrimEnd())
+                 Assert.Equal(vbLf & "一" & vbLf & "甲文" & vbLf & "二" & vbLf & "乙文", main.ConText.Text)
+                 ' A note without children leaves the status bar as it was.
+                 main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.SelectedNode, "一")
+                 main.合并子级EN.PerformClick()
+                 Assert.False(main.ProgressBar_Con.Visible)
+                 Assert.True(main.TackPlace.Visible)
              End Sub)
     End Sub
 
