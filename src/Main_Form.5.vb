@@ -312,7 +312,8 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub ConText_LinkClicked(sender As Object, e As LinkClickedEventArgs) Handles ConText.LinkClicked
-        System.Diagnostics.Process.Start(e.LinkText)
+        ' On Unix the desktop's opener is handed the link: Mono can't start a web address itself.
+        If Environment.OSVersion.Platform = PlatformID.Unix Then Process.Start("xdg-open", e.LinkText) Else Process.Start(e.LinkText)
     End Sub
 
     Private Sub 保存SToolStripButton_Click(ByVal sender As Object, ByVal e As EventArgs) Handles 保存SToolStripMenuItem.Click, 保存SToolStripButton.Click

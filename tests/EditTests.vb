@@ -92,7 +92,7 @@ Public Class EditTests
                  ' Curly double quotes are turned straight in the RTF (\ldblquote, \rdblquote).
                  main.ConText.Text = "说" & ChrW(&H201C) & "好" & ChrW(&H201D)
                  main.中英标点转换MenuItem.PerformClick()
-                 Assert.Equal("说""好""", main.ConText.Text.TrimEnd())
+                 Assert.Equal("说""好""", main.ConText.Text)
              End Sub)
     End Sub
 
@@ -224,6 +224,16 @@ Public Class EditTests
                  Dim row = Query("SELECT 格式, 文本 FROM 记录").Rows(0)
                  Assert.True(CBool(row(0)))
                  Assert.Equal("粗体字", row(1).ToString().TrimEnd())
+             End Sub)
+    End Sub
+
+    <Fact>
+    Sub ClickedLinkIsHandedToTheDesktopOpener()
+        OnUI(Sub()
+                 Dim main = StartProgram()
+                 Dim opened = RecordingOpener()
+                 Raise(main, "ConText_LinkClicked", main.ConText, New LinkClickedEventArgs("http://example.org/a?b=1&c=2"))
+                 Assert.Equal("http://example.org/a?b=1&c=2", opened())
              End Sub)
     End Sub
 

@@ -35,8 +35,10 @@ Public Class SystemTests
                      Dim main = StartProgram()
                      WebRequest.DefaultWebProxy = New WebProxy("http://127.0.0.1:18931")
                      Dim shown As 烂笔头.UpDate_Form = Nothing
+                     Dim opened = RecordingOpener()
                      WhenDialog("UpDate_Form", Sub(dialog)
                                     shown = dialog
+                                    Raise(dialog, "Label_Link_LinkClicked", shown.Label_Link, New LinkLabelLinkClickedEventArgs(Nothing))
                                     dialog.Close()
                                 End Sub)
                      main.检查更新_Tool.PerformClick()
@@ -44,6 +46,7 @@ Public Class SystemTests
                      Assert.Equal("1.1.0.0", shown.TextBox_New.Text)
                      Assert.Equal("修正自动保存的问题。" & vbCrLf & "新增图片简介。", shown.TextBox_Up.Text)
                      Assert.Equal("http://updates.example/item/download?id=1&v=1.1", shown.Label_Link.Text)
+                     Assert.Equal(shown.Label_Link.Text, opened())
                  End Sub)
         Finally
             server.Kill()

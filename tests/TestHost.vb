@@ -134,6 +134,27 @@ Module TestHost
         Return said
     End Function
 
+    ''' <summary>
+    ''' Puts an xdg-open of its own first on the PATH; the address it is handed is read by the
+    ''' function returned (Nothing until it has run).
+    ''' </summary>
+    Function RecordingOpener() As Func(Of String)
+        Dim folder As String = Path.Combine(ProgramDir, "opener")
+        Dim record As String = Path.Combine(folder, "opened")
+        Directory.CreateDirectory(folder)
+        IO.File.Delete(record)
+        IO.File.WriteAllText(Path.Combine(folder, "xdg-open"), "#!/bin/sh" & vbLf & "printf %s ""$1"" > '" & record & "'" & vbLf)
+        Process.Start("chmod", "+x " & Path.Combine(folder, "xdg-open")).WaitForExit()
+        If Not Environment.GetEnvironmentVariable("PATH").StartsWith(folder) Then Environment.SetEnvironmentVariable("PATH", folder & ":" & Environment.GetEnvironmentVariable("PATH"))
+        Return Function()
+                   For i As Integer = 1 To 50
+                       If IO.File.Exists(record) Then Return IO.File.ReadAllText(record)
+                       Thread.Sleep(100)
+                   Next
+                   Return Nothing
+               End Function
+    End Function
+
     ''' <summary>Edits a node's label in place, as a user types a new name.</summary>
     Sub Rename(ByVal node As TreeNode, ByVal label As String)
         node.BeginEdit()
