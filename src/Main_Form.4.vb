@@ -357,13 +357,15 @@ Partial Public Class Main_Form
         Dim OleDbConnection As OleDb.OleDbConnection
         Dim OleDbCommand As OleDb.OleDbCommand
         Try
-            ' The selected row is deleted first. Then every row filed under it is deleted, so
-            ' removing a category also removes its bookmarks, one level deep.
-            SqlStr = "DELETE FROM 书签 WHERE 节点=?"
+            ' The selected row is deleted first, within its own parent (a note may be bookmarked
+            ' in other categories too). Then every row filed under it is deleted, so removing a
+            ' category also removes its bookmarks, one level deep.
+            SqlStr = "DELETE FROM 书签 WHERE 节点=? AND 目录=?"
             OleDbConnection = New OleDb.OleDbConnection(AccessConnectionString)
             OleDbConnection.Open()
             OleDbCommand = New OleDb.OleDbCommand(SqlStr, OleDbConnection)
             OleDbCommand.Parameters.AddWithValue("?", NodeID)
+            OleDbCommand.Parameters.AddWithValue("?", Mark_TreeView.SelectedNode.Parent.Name)
             OleDbCommand.ExecuteNonQuery()
             OleDbConnection.Close()
         Catch ex As Exception

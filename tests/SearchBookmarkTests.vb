@@ -56,16 +56,19 @@ Public Class SearchBookmarkTests
                  Assert.Equal("笔记", main.Dir_TreeView.SelectedNode.Text)
                  Assert.Equal(0, main.TabControl1.SelectedIndex)
 
-                 ' The bookmark of note 1 goes alone: category 1 and its row stay.
+                 ' The bookmark of note 1 goes alone: category 1 and the note's bookmark in another
+                 ' category stay.
+                 main.AddMark("书签", "工作", "TempDir", 0, 1)
+                 main.AddMark("C3", "笔记", "1", 2, 5)
                  main.Mark_TreeView.SelectedNode = mark
                  AnswerMessage(DialogResult.OK)
                  main.删除书签MenuItem.PerformClick()
-                 Assert.Equal({"读书"}, Query("SELECT 名称 FROM 书签").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+                 Assert.Equal({"读书", "工作", "笔记"}, Query("SELECT 名称 FROM 书签 ORDER BY 编号").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
                  main.Mark_TreeView.SelectedNode = category
                  AnswerMessage(DialogResult.OK)
                  main.删除书签MenuItem.PerformClick()
-                 Assert.Equal(0, Query("SELECT * FROM 书签").Rows.Count)
-                 Assert.Empty(main.Mark_TreeView.Nodes(0).Nodes)
+                 Assert.Equal({"工作", "笔记"}, Query("SELECT 名称 FROM 书签 ORDER BY 编号").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
+                 Assert.Null(category.TreeView)
              End Sub)
     End Sub
 
