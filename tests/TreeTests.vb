@@ -102,7 +102,8 @@ Public Class TreeTests
                  Dim main = StartProgram()
                  main.AddNode("烂笔头", "长", True, "短", 2, 5)
                  main.Dir_TreeView.SelectedNode = Child(main.Dir_TreeView.Nodes(0), "长")
-                 main.ConText.Text = New String("字"c, 500001)
+                 ' Lines of a thousand characters: Mono lays out one line of 500001 characters for minutes.
+                 main.ConText.Text = String.Join(vbLf, Enumerable.Repeat(New String("字"c, 999), 501))
                  Assert.Equal(Color.Red, main.RichTextStatu.ForeColor)
                  main.保存SToolStripButton.PerformClick()
                  Assert.Equal("短", Query("SELECT 文本 FROM 记录").Rows(0)(0))
