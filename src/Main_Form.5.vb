@@ -182,7 +182,9 @@ Partial Public Class Main_Form
             Dir_TreeView.Nodes(0).Nodes.Add("NULL")
             Dir_TreeView.Nodes(0).Expand()
             Dim n As String = GetSetting("MyNote", "TreeNode", "Selected", "")
-            If n <> "" Then FindNode(n)
+            ' With no note remembered the root is selected, as Windows' tree selects its first node
+            ' on focus; Mono's leaves none, and 新建 then has no node to add to.
+            If n <> "" Then FindNode(n) Else Dir_TreeView.SelectedNode = Dir_TreeView.Nodes(0)
             ConText.SelectionStart = GetSetting("MyNote", "TextMark", "LastText", "0")
             Me.TopMost = GetSetting("MyNote", "FormTop", "TopMost", "0")
             AddText()

@@ -423,8 +423,11 @@ Partial Public Class Main_Form
         Status_CurNode.Visible = True
         ConText.Text = ""
         ' The database is cleared first. Removing the tree node then drops its whole subtree from
-        ' view at once.
+        ' view at once. Its parent is selected then, as Windows' tree selects another node; Mono's
+        ' leaves none, for 新建 and 删除 to fail on.
+        Dim ParentNode As TreeNode = Dir_TreeView.SelectedNode.Parent
         Dir_TreeView.SelectedNode.Remove()
+        Dir_TreeView.SelectedNode = ParentNode
         Me.Cursor = Cursors.Default
     End Sub
 
