@@ -3,12 +3,19 @@ Imports System.IO
 ''' <summary>Common phrases, the hot keys that send them, and adding several text files.</summary>
 Public Class PhraseTests
 
-    ''' <summary>Sends WM_HOTKEY with the id RegisterHotKey was given, as the system does.</summary>
-    Private Sub HotKey(ByVal id As Integer)
-        Dim notify = Forms.Notify_Form
-        Dim m As Message = Message.Create(notify.Handle, 烂笔头.Notify_Form.WM_HOTKEY, New IntPtr(id), IntPtr.Zero)
-        notify.GetType().GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(notify, New Object() {m})
-    End Sub
+    ''' <summary>
+    ''' Presses keys on the test's X display, as a user does, then pumps messages until done
+    ''' holds or five seconds pass.
+    ''' </summary>
+    Private Function Press(ByVal keys As String, ByVal done As Func(Of Boolean)) As Boolean
+        Process.Start(New ProcessStartInfo("xdotool", "key " & keys) With {.UseShellExecute = False}).WaitForExit()
+        Dim timer = Stopwatch.StartNew()
+        While Not done() AndAlso timer.ElapsedMilliseconds < 5000
+            Application.DoEvents()
+            Threading.Thread.Sleep(20)
+        End While
+        Return done()
+    End Function
 
     <Fact>
     Sub PhrasesAreSavedAndLoadedAgainByChoosingTheCategory()
@@ -38,11 +45,12 @@ Public Class PhraseTests
     <Fact>
     Sub CtrlOneSendsTheFirstPhraseThroughTheClipboard()
         OnUI(Sub()
-                 StartProgram()
+                 StartProgram().ConText.Focus()
                  Forms.Text_Form.Rich_O1.Text = "常用短语一"
                  Assert.False(Forms.Text_Form.Radio_VK.Checked)
-                 HotKey(2)
-                 Assert.Equal("常用短语一", Clipboard.GetText())
+                 Assert.True(Press("ctrl+1", Function() Clipboard.GetText() = "常用短语一"))
+                 ' The keys after the hot key reach the program: Ctrl isn't left held down.
+                 Assert.Equal(Keys.None, Control.ModifierKeys)
              End Sub)
     End Sub
 
@@ -52,8 +60,7 @@ Public Class PhraseTests
                  Dim main = StartProgram()
                  Forms.Notify_Form.Notify_隐藏窗口.PerformClick()
                  Assert.False(main.Visible)
-                 HotKey(1)
-                 Assert.True(main.Visible)
+                 Assert.True(Press("F4", Function() main.Visible))
                  Assert.False(Forms.Notify_Form.Notify_隐藏窗口.Checked)
              End Sub)
     End Sub
