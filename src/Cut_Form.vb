@@ -1,6 +1,8 @@
 Public Class Cut_Form
 
     Private Sub Button_WOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_WOK.Click
+        ' Without a keyword there are no chapter names to cut at.
+        If TextBox_KeyWord.Text = "" Then Exit Sub
         sender.Enabled = False '使用"判断类型法"点名它是谁，避免了“强制转换”
 
         '比较复杂的是最下方这一段，了解它需要先了解底层的工作
@@ -28,8 +30,7 @@ Public Class Cut_Form
         For i As Integer = 0 To Cut_Array.Length - 1
             ProgressBar1.Value = i '进度条
             ' A line counts as a heading only when it is under 20 characters long and contains the
-            ' keyword. InStr returns a position, and any nonzero position counts as True. An empty
-            ' keyword matches every short line.
+            ' keyword. InStr returns a position, and any nonzero position counts as True.
             If Cut_Array(i).Length < 20 And InStr(Cut_Array(i), TextBox_KeyWord.Text) Then
                 If Cut_Files_Text <> "" And Cut_Files_Text.Split(vbLf).Length > 5 Then
                     Cut_Files_Num += 1
@@ -125,6 +126,8 @@ Public Class Cut_Form
     End Sub
 
     Private Sub Button_NOK_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Button_NOK.Click
+        ' A count under one character gives no pieces to cut.
+        If Val(TextBox_Num.Text) < 1 Then Exit Sub
         sender.Enabled = False
         Dim Cut_Text, Cut_Files_Name, Cut_Files_Text, Cut_Files_NodeName As String
         Dim Cut_NumText As String '文件名的序号
@@ -153,9 +156,8 @@ Public Class Cut_Form
             End If
             Cut_Files_Name = Main_Form.Dir_TreeView.SelectedNode.Text & Cut_NumText
 
-            ' The number is moved to the front, e.g. "Book03" becomes "03Book". Every occurrence
-            ' of the number is removed from the name.
-            If CheckBox_NID.Checked = True Then Cut_Files_Name = Cut_NumText & Cut_Files_Name.Replace(Cut_NumText, "")
+            ' The number is moved to the front, e.g. "Book03" becomes "03Book".
+            If CheckBox_NID.Checked = True Then Cut_Files_Name = Cut_NumText & Main_Form.Dir_TreeView.SelectedNode.Text
             ' Mid is 1-based, so piece i starts at i*count+1.
             Cut_Files_Text = Mid(Cut_Text, i * Val(TextBox_Num.Text) + 1, Val(TextBox_Num.Text)).Replace("""", "双引号")
             Cut_Files_NodeName = Main_Form.Dir_TreeView.SelectedNode.Name

@@ -35,7 +35,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
             If (process1.Id <> current.Id) Then
                 ' 确定是否已前运行的实例
                 ' 就是这个程序的 
-                If (System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = current.MainModule.FileName) Then
+                If (System.Reflection.Assembly.GetExecutingAssembly().Location.Replace("/", "\") = process1.MainModule.FileName) Then
                     ' 返回匹配的运行实例
                     Return True
                 End If
@@ -140,28 +140,45 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                     ' SendKeys reads + ^ % ~ braces, brackets and parentheses as key codes, so the
                     ' text is not typed literally. The clipboard path below pastes the text
                     ' unchanged.
-                    SendKeys.SendWait(Text_Form.Rich_O1.Text)
+                    Try
+                        SendKeys.SendWait(Text_Form.Rich_O1.Text)
+                    Catch ex As ArgumentException
+                        ' A brace or bracket without its pair is no key to send.
+                        MsgBox(ex.Message)
+                    End Try
                 Else
                     CopyPest(Text_Form.Rich_O1)
                 End If
             ElseIf flag = New IntPtr(3) Then
                 '获取 Rich_O控件中内容
                 If Text_Form.Radio_VK.Checked = True Then
-                    SendKeys.SendWait(Text_Form.Rich_O2.Text)
+                    Try
+                        SendKeys.SendWait(Text_Form.Rich_O2.Text)
+                    Catch ex As ArgumentException
+                        MsgBox(ex.Message)
+                    End Try
                 Else
                     CopyPest(Text_Form.Rich_O2)
                 End If
             ElseIf flag = New IntPtr(4) Then
                 '获取 Rich_O控件中内容
                 If Text_Form.Radio_VK.Checked = True Then
-                    SendKeys.SendWait(Text_Form.Rich_O3.Text)
+                    Try
+                        SendKeys.SendWait(Text_Form.Rich_O3.Text)
+                    Catch ex As ArgumentException
+                        MsgBox(ex.Message)
+                    End Try
                 Else
                     CopyPest(Text_Form.Rich_O3)
                 End If
             ElseIf flag = New IntPtr(5) Then
                 '获取
                 If Text_Form.Radio_VK.Checked = True Then
-                    SendKeys.SendWait(Main_Form.ConText.Text)
+                    Try
+                        SendKeys.SendWait(Main_Form.ConText.Text)
+                    Catch ex As ArgumentException
+                        MsgBox(ex.Message)
+                    End Try
                 Else
                     CopyPest(Main_Form.ConText)
                 End If

@@ -51,6 +51,11 @@ Public Class PhraseTests
                  Assert.True(Press("ctrl+1", Function() Clipboard.GetText() = "常用短语一"))
                  ' The keys after the hot key reach the program: Ctrl isn't left held down.
                  Assert.Equal(Keys.None, Control.ModifierKeys)
+                 ' Typed, a brace without its pair is reported, and the program goes on.
+                 Forms.Text_Form.Radio_VK.Checked = True
+                 Forms.Text_Form.Rich_O1.Text = "a{b"
+                 Dim said = AnswerMessage(DialogResult.OK)
+                 Assert.True(Press("ctrl+1", Function() said.Count = 1))
              End Sub)
     End Sub
 

@@ -200,6 +200,14 @@ Public Class TreeTests
                  Assert.Equal({"段1", "段2", "段3"}, pieces.Select(Function(r) r(0)))
                  Assert.Equal({"abcd", "efgh", "ij"}, pieces.Select(Function(r) r(1)))
                  Assert.Equal({"段1", "段2", "段3"}, main.Dir_TreeView.SelectedNode.Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                 ' A count of nothing cuts nothing, and the dialog stays usable.
+                 Forms.Cut_Form.Show()
+                 Forms.Cut_Form.TabControl1.SelectedIndex = 1
+                 Forms.Cut_Form.TextBox_Num.Text = "0"
+                 Forms.Cut_Form.Button_NOK.PerformClick()
+                 Assert.True(Forms.Cut_Form.Button_NOK.Enabled)
+                 Assert.Equal(3, Query("SELECT * FROM 记录 WHERE 目录=?", id).Rows.Count)
+                 Forms.Cut_Form.Close()
              End Sub)
     End Sub
 
