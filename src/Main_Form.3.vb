@@ -171,15 +171,17 @@ Partial Public Class Main_Form
         Dim FieldName As String = e.Node.Name
         Try
             Dim sqlSTR As String = "UPDATE 记录 SET 节点=? WHERE 编号=?"
-            Dim AccessConn As New OleDbConnection(AccessConnectionString)
-            AccessConn.Open()
-            Dim NodeStatus As New OleDbCommand(sqlSTR, AccessConn)
-            NodeStatus.Parameters.AddWithValue("?", e.Label)
-            NodeStatus.Parameters.AddWithValue("?", CInt(FieldName))
-            NodeStatus.ExecuteNonQuery()
-            AccessConn.Close()
+            Using AccessConn As New OleDbConnection(AccessConnectionString)
+                AccessConn.Open()
+                Dim NodeStatus As New OleDbCommand(sqlSTR, AccessConn)
+                NodeStatus.Parameters.AddWithValue("?", e.Label)
+                NodeStatus.Parameters.AddWithValue("?", CInt(FieldName))
+                NodeStatus.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
+            ' The name that was not stored is not shown either.
+            e.CancelEdit = True
             MsgBox(ex.Message, , sender.Text)
         End Try
 
@@ -191,7 +193,7 @@ Partial Public Class Main_Form
         Status_CurNode.Visible = True
         ' The new label is not yet applied during AfterLabelEdit, so e.Node.Text still holds the
         ' old name to replace.
-        Status_CurNode.Text = Status_CurNode.Text.Replace(e.Node.Text, e.Label)
+        If Not e.CancelEdit Then Status_CurNode.Text = Status_CurNode.Text.Replace(e.Node.Text, e.Label)
     End Sub
 
     Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles Dir_TreeView.ItemDrag
@@ -396,13 +398,13 @@ Partial Public Class Main_Form
             End If
 
             Dim sqlSTR As String = "UPDATE 记录 SET 文本=? WHERE 编号=?"
-            Dim AccessConn As New OleDbConnection(AccessConnectionString)
-            AccessConn.Open()
-            Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
-            AddFirends.Parameters.AddWithValue("?", Contect)
-            AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
-            AddFirends.ExecuteNonQuery()
-            AccessConn.Close()
+            Using AccessConn As New OleDbConnection(AccessConnectionString)
+                AccessConn.Open()
+                Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
+                AddFirends.Parameters.AddWithValue("?", Contect)
+                AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
+                AddFirends.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("保存记录出错" & vbNewLine & "信息：" & ex.Message, , "保存")
         End Try
@@ -410,13 +412,13 @@ Partial Public Class Main_Form
         Try
 
             Dim sqlSTR As String = "UPDATE 记录 SET 格式=? WHERE 编号=?"
-            Dim AccessConn As New OleDbConnection(AccessConnectionString)
-            AccessConn.Open()
-            Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
-            AddFirends.Parameters.AddWithValue("?", 清除格式_ToolStrip.Checked)
-            AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
-            AddFirends.ExecuteNonQuery()
-            AccessConn.Close()
+            Using AccessConn As New OleDbConnection(AccessConnectionString)
+                AccessConn.Open()
+                Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
+                AddFirends.Parameters.AddWithValue("?", 清除格式_ToolStrip.Checked)
+                AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
+                AddFirends.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox("保存记录格式出错" & vbNewLine & "信息：" & ex.Message, , "保存")
         End Try

@@ -132,7 +132,9 @@ Partial Public Class Main_Form
                 Dim OleDbAdapter As New OleDb.OleDbDataAdapter(SqlStr, OleDbConnection)
                 Dim DataSet As New DataSet
                 OleDbAdapter.Fill(DataSet)
-                If DataSet.Tables(0).Rows.Count = 0 Then Exit Sub
+                OleDbConnection.Close()
+                ' With no notes at all, the status line below reports that nothing was found.
+                If DataSet.Tables(0).Rows.Count = 0 Then Exit Try
                 Dim RichText As New RichTextBox
                 Dim RowStr As String
                 Dim IsRtf As Boolean
@@ -166,7 +168,6 @@ Partial Public Class Main_Form
                     Else
                     End If
                 Next
-                OleDbConnection.Close()
             Catch ex As Exception
                 Me.Cursor = Cursors.Default
                 MsgBox(ex.Message, , sender.Text)
@@ -220,6 +221,7 @@ Partial Public Class Main_Form
             OleDbAdapter.SelectCommand.Parameters.AddWithValue("?", e.Node.Name)
             DataSet = New DataSet
             OleDbAdapter.Fill(DataSet)
+            OleDbConnection.Close()
             If DataSet.Tables(0).Rows.Count = 0 Then Exit Sub
             For Count = 0 To DataSet.Tables(0).Rows.Count - 1
                 MarkNode = New TreeNode
@@ -232,7 +234,6 @@ Partial Public Class Main_Form
                 MarkNode.Nodes.Add("Null")
                 e.Node.Nodes.Add(MarkNode)
             Next
-            OleDbConnection.Close()
         Catch ex As Exception
             MsgBox(SqlStr & "语句错误" & ex.Message, , sender.Text)
         End Try
@@ -274,7 +275,7 @@ Partial Public Class Main_Form
         ' Collapsing and expanding reloads the root's children from the table through
         ' BeforeExpand. This swaps the unnamed placeholder node for one whose Name is the real 节点.
         Mark_TreeView.Nodes(0).Expand()
-        For Each Node As TreeNode In Mark_TreeView.SelectedNode.Nodes
+        For Each Node As TreeNode In Mark_TreeView.Nodes(0).Nodes
             ' If several categories are still called 新分类, the first one found is the one put into
             ' edit mode.
             If Node.Text = "新分类" Then
@@ -307,7 +308,7 @@ Partial Public Class Main_Form
             Dim OleDbAdapter As OleDb.OleDbDataAdapter
             Dim DataSet As DataSet
             Try
-                SqlStr = "SELECT * FROM 书签 "
+                SqlStr = "SELECT * FROM 书签 ORDER BY 编号"
                 OleDbConnection = New OleDb.OleDbConnection(AccessConnectionString)
                 OleDbConnection.Open()
                 OleDbAdapter = New OleDb.OleDbDataAdapter(SqlStr, OleDbConnection)
@@ -315,8 +316,8 @@ Partial Public Class Main_Form
                 OleDbAdapter.Fill(DataSet)
                 OleDbConnection.Close()
                 If DataSet.Tables(0).Rows.Count = 0 Then Exit Sub
-                ' The new category's 编号 is taken from the last row of an unordered SELECT, so this
-                ' relies on that row being the one just inserted.
+                ' The new category's 编号 is taken from the last row in 编号 order, the one just
+                ' inserted.
                 Index = DataSet.Tables(0).Rows(DataSet.Tables(0).Rows.Count - 1)(0)
             Catch ex As Exception
                 MsgBox("读书签出错" & vbNewLine & "信息：" & ex.Message, , "读取")
@@ -427,7 +428,7 @@ Partial Public Class Main_Form
                 End If
             End If
         Next
-        If ADLink.Count > 0 Then
+        If ADLink <> "" Then
             ADText = ADText.Trim(vbCrLf)
             ADLink = ADLink.Trim(vbCrLf)
             AD_Timer.Enabled = True

@@ -12,8 +12,8 @@ Partial Public Class Main_Form
         If ADIndex = ADText.Split(vbCrLf).Count Then ADIndex = 0
         RichTextStatu.Text = ADText.Split(vbCrLf)(ADIndex).Trim(vbLf)
         ' Skips the next piece when it is shorter than 3 characters after trimming, so blank
-        ' separator lines are never shown.
-        If ADText.Split(vbCrLf)(ADIndex + 1).Trim(vbLf).Length < 3 Then ADIndex += 1
+        ' separator lines are never shown. After the last piece the next is the first.
+        If ADIndex + 1 < ADText.Split(vbCrLf).Count AndAlso ADText.Split(vbCrLf)(ADIndex + 1).Trim(vbLf).Length < 3 Then ADIndex += 1
     End Sub
 
     Public Sub GetAllDB()
@@ -193,8 +193,8 @@ Partial Public Class Main_Form
             AddHandler Com_DB.SelectedIndexChanged, AddressOf Com_DB_SelectedIndexChanged
         Catch ex As Exception
             ' This deletes the registry key that SaveSetting("MyNote", ...) writes to, so the next
-            ' start falls back to every default.
-            My.Computer.Registry.CurrentUser.DeleteSubKeyTree("Software\VB and VBA Program Settings\MyNote")
+            ' start falls back to every default. On a first start there is none to delete.
+            My.Computer.Registry.CurrentUser.DeleteSubKeyTree("Software\VB and VBA Program Settings\MyNote", False)
             MsgBox("错误：" & ex.Message & vbCrLf & "请尝试重新运行窗体，或联系作者。", , ex.Source)
             Notify_Form.TopMost = False
             Help_Form.ShowDialog()
@@ -227,8 +227,10 @@ Partial Public Class Main_Form
             MsgBox("读取短语信息出错" & vbCrLf & "信息：" & ex.Message, , "读取")
             Exit Sub
         End Try
-        ' This assumes the saved index is within the newly loaded item list.
-        Text_Form.ComboBox1.SelectedIndex = GetSetting("MyNote", "Text_Form", "Text_Class", "0")
+        ' A saved index past this database's categories falls back to the first.
+        Dim TextClass As Integer = GetSetting("MyNote", "Text_Form", "Text_Class", "0")
+        If TextClass >= Text_Form.ComboBox1.Items.Count Then TextClass = 0
+        Text_Form.ComboBox1.SelectedIndex = TextClass
     End Sub
 
     Private Sub 已阅_Tool_Click(sender As Object, e As EventArgs) Handles 已阅_Tool.Click
@@ -338,11 +340,11 @@ Partial Public Class Main_Form
             Else
                 SaveText = "UPDATE 记录 SET 自动缩放=False WHERE 编号=" & Dir_TreeView.SelectedNode.Name
             End If
-            Dim DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
-            DBConnection.Open()
-            Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
-            DBCommand.ExecuteNonQuery()
-            DBConnection.Close()
+            Using DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
+                DBConnection.Open()
+                Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
+                DBCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , sender.Text)
         End Try
@@ -352,11 +354,11 @@ Partial Public Class Main_Form
             ' The Boolean turns into True or False in the SQL text, which Jet reads as a Yes/No
             ' value.
             SaveText = "UPDATE 记录 SET 格式=" & 清除格式_ToolStrip.Checked & " WHERE 编号=" & Dir_TreeView.SelectedNode.Name
-            Dim DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
-            DBConnection.Open()
-            Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
-            DBCommand.ExecuteNonQuery()
-            DBConnection.Close()
+            Using DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
+                DBConnection.Open()
+                Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
+                DBCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , sender.Text)
         End Try
@@ -376,14 +378,16 @@ Partial Public Class Main_Form
             End If
             ' OleDb binds ? by position, so the parameter name below is only a label.
             SaveText = "UPDATE 记录 SET 文本=? WHERE 编号=" & Dir_TreeView.SelectedNode.Name
-            Dim DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
-            DBConnection.Open()
-            Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
-            DBCommand.Parameters.Add("@文本", OleDb.OleDbType.LongVarWChar).Value = Text
-            DBCommand.ExecuteNonQuery()
-            DBConnection.Close()
+            Using DBConnection As New OleDb.OleDbConnection(AccessConnectionString)
+                DBConnection.Open()
+                Dim DBCommand As OleDb.OleDbCommand = New OleDb.OleDbCommand(SaveText, DBConnection)
+                DBCommand.Parameters.Add("@文本", OleDb.OleDbType.LongVarWChar).Value = Text
+                DBCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , sender.Text)
+            ' Nothing was stored, so the status does not say so.
+            Exit Sub
         End Try
         RichTextStatu.Text = "已保存！"
     End Sub
@@ -423,7 +427,9 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub AutoSave_Timer_Tick(sender As Object, e As EventArgs) Handles AutoSave_Timer.Tick
-        保存SToolStripButton_Click(sender, e)
+        ' The timer has no caption for an error message's title, so the save button stands as the
+        ' sender.
+        保存SToolStripButton_Click(保存SToolStripButton, e)
         ' This is relabelled only if the save got to the end. A read-only or oversized note keeps
         ' its own message.
         If RichTextStatu.Text = "已保存！" Then RichTextStatu.Text = "自动保存！"

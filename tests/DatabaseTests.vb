@@ -23,11 +23,15 @@ Public Class DatabaseTests
                  NewDatabase("工作")
                  QueryDb("工作", "INSERT INTO 记录(节点,格式,文本,目录,图标,标记) VALUES('会议',1,'纪要','烂笔头',2,5)")
                  QueryDb("工作", "INSERT INTO 书签(目录,名称,节点,图标,标记) VALUES('书签','项目','C1',0,1)")
+                 ' The second phrase category was chosen; this database has one only.
+                 QueryDb("工作", "INSERT INTO 短语 VALUES('会议','议程','','')")
+                 SaveSetting("MyNote", "Text_Form", "Text_Class", "1")
                  main.GetAllDB()
                  main.Com_DB.SelectedItem = "工作"
                  Assert.Equal("工作", main.AccessDB)
                  Assert.Equal({"会议"}, main.Dir_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                  Assert.Equal({"项目"}, main.Mark_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
+                 Assert.Equal("议程", Forms.Text_Form.Rich_O1.Text)
                  ' The edit went into the database it was made in.
                  Assert.Equal("未保存的修改", Query("SELECT 文本 FROM 记录").Rows(0)(0))
                  main.Dir_TreeView.SelectedNode = main.Dir_TreeView.Nodes(0).Nodes(0)

@@ -69,6 +69,11 @@ Public Class SearchBookmarkTests
                  main.删除书签MenuItem.PerformClick()
                  Assert.Equal({"工作", "笔记"}, Query("SELECT 名称 FROM 书签 ORDER BY 编号").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
                  Assert.Null(category.TreeView)
+                 ' Made with no node selected after that, the new category is the one to name.
+                 main.新建分类MenuItem.PerformClick()
+                 Assert.Equal("新分类", main.Mark_TreeView.SelectedNode.Text)
+                 Assert.True(main.Mark_TreeView.SelectedNode.IsEditing)
+                 main.Mark_TreeView.SelectedNode.EndEdit(True)
              End Sub)
     End Sub
 

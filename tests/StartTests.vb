@@ -11,6 +11,15 @@ Public Class StartTests
                  Assert.Equal("Note", main.Com_DB.Text)
                  Assert.Contains("Note", main.Com_DB.Items.Cast(Of String))
              End Sub)
+        ' A first start (the one above saved no settings) with no database beside the program
+        ' reports it and shows help, then ends: in a helper of its own.
+        For Each database As String In IO.Directory.GetFiles(ProgramDir, "*.mdb")
+            IO.File.Delete(database)
+        Next
+        Dim helper = Process.Start(New ProcessStartInfo("mono", "FailedStart.exe") With {.WorkingDirectory = ProgramDir, .UseShellExecute = False, .RedirectStandardOutput = True})
+        Dim shown As String = helper.StandardOutput.ReadToEnd()
+        Assert.True(helper.WaitForExit(60000))
+        Assert.Equal({"MessageBoxForm", "Help_Form"}, shown.Split({vbLf}, StringSplitOptions.RemoveEmptyEntries))
     End Sub
 
     <Fact>

@@ -68,6 +68,14 @@ Public Class TreeTests
                  Raise(main, "AutoSave_Timer_Tick", main.AutoSave_Timer, EventArgs.Empty)
                  Assert.Equal("二自动", Query("SELECT 文本 FROM 记录 WHERE 节点='乙'").Rows(0)(0))
                  Assert.Equal("自动保存！", main.RichTextStatu.Text)
+                 ' When the database can't be opened, auto-save reports it and the program goes on.
+                 Dim db As String = Path.Combine(ProgramDir, "Note.mdb")
+                 File.Move(db, db & ".away")
+                 main.ConText.Text = "二未存"
+                 Dim said = {AnswerMessage(DialogResult.OK), AnswerMessage(DialogResult.OK), AnswerMessage(DialogResult.OK)}
+                 Raise(main, "AutoSave_Timer_Tick", main.AutoSave_Timer, EventArgs.Empty)
+                 File.Move(db & ".away", db)
+                 Assert.All(said, Sub(message) Assert.Single(message))
                  main.ConText.Text = "二隐藏"
                  main.Close()
                  Assert.Equal("二隐藏", Query("SELECT 文本 FROM 记录 WHERE 节点='乙'").Rows(0)(0))
