@@ -21,6 +21,8 @@ Partial Public Class Main_Form
                     Dim myFormat As DataFormats.Format
                     myFormat = DataFormats.GetFormat(DataFormats.Bitmap)
                     ConText.Paste(myFormat)
+                    ' The editor holds its own copy, so the file is let go.
+                    OpenImage.Dispose()
                 Catch ex As Exception
 
                     MessageBox.Show(ex.Message)
@@ -199,9 +201,8 @@ Partial Public Class Main_Form
                 AccessConnection.Close()
                 AccessDataSet = New DataSet
                 AccessDataAdapter.Fill(AccessDataSet)
-                ' A node with no record ends this level's loop, so its later siblings and their
-                ' children are not exported.
-                If AccessDataSet.Tables(0).Rows.Count = 0 Then Exit Sub
+                ' A node with no record writes no file; its later siblings are still exported.
+                If AccessDataSet.Tables(0).Rows.Count = 0 Then Exit Try
                 ' Column 2 tells plain text (True) from RTF (False). Column 3 holds the body with
                 ' each double quote stored as the placeholder "双引号", which is turned back here.
                 If CBool(AccessDataSet.Tables(0).Rows(0)(2)) Then
@@ -313,7 +314,15 @@ Partial Public Class Main_Form
         Dim EMark As String() = Split(",|.|/|<|>|?|;|'|:|[|]|\|{|}|~|!|$|*|(|)", "|")
         MyRichTextBox.Rtf = ConText.Rtf
         For i As Integer = 0 To CMark.Length - 1 Step 1
-            MyRichTextBox.Text = MyRichTextBox.Text.Replace(CMark(i), EMark(i))
+            ' Each mark is replaced where it stands, so the text keeps its formatting. Every mark
+            ' is one character, so the places found in the text stay right.
+            Dim Plain As String = MyRichTextBox.Text
+            Dim At As Integer = Plain.IndexOf(CMark(i))
+            Do While At >= 0
+                MyRichTextBox.Select(At, 1)
+                MyRichTextBox.SelectedText = EMark(i)
+                At = Plain.IndexOf(CMark(i), At + 1)
+            Loop
         Next
         ' Curly double quotes live in the RTF as the control words \ldblquote and \rdblquote, not
         ' as text, so they are replaced in the RTF source after the text pass.
@@ -328,7 +337,13 @@ Partial Public Class Main_Form
         MyRichTextBox.Rtf = ConText.Rtf
         For i As Integer = 0 To CMark.Length - 1 Step 1
             ' This direction leaves double quotes as they are.
-            MyRichTextBox.Text = MyRichTextBox.Text.Replace(EMark(i), CMark(i))
+            Dim Plain As String = MyRichTextBox.Text
+            Dim At As Integer = Plain.IndexOf(EMark(i))
+            Do While At >= 0
+                MyRichTextBox.Select(At, 1)
+                MyRichTextBox.SelectedText = CMark(i)
+                At = Plain.IndexOf(EMark(i), At + 1)
+            Loop
         Next
         ConText.Rtf = MyRichTextBox.Rtf
     End Sub
@@ -406,8 +421,8 @@ Partial Public Class Main_Form
         If e.KeyCode = Keys.Delete Then 删除记录_Click(sender, e)
     End Sub
     Private Sub 删除记录_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除记录DC.Click
-        ' The first top-level node can never be deleted.
-        If Dir_TreeView.SelectedNode Is Dir_TreeView.Nodes(0) Then Exit Sub
+        ' The first top-level node can never be deleted, and with no node selected there is none.
+        If Dir_TreeView.SelectedNode Is Nothing Or Dir_TreeView.SelectedNode Is Dir_TreeView.Nodes(0) Then Exit Sub
         If MsgBox("删除后记录将不可恢复！是否继续？", MsgBoxStyle.YesNo, "警告") = MsgBoxResult.No Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
         Dim NComNodeName As String
@@ -440,13 +455,13 @@ Partial Public Class Main_Form
             Dim AccessCommand As OleDbCommand
             Dim strSQL As String
             strSQL = "DELETE FROM 记录 WHERE 编号=?"
-            Dim AccessConnection As New OleDbConnection(AccessConnectionString)
-            '创建数据库连接
-            AccessConnection.Open()              '打开数据库
-            AccessCommand = New OleDbCommand(strSQL, AccessConnection)
-            AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
-            AccessCommand.ExecuteNonQuery()
-            AccessConnection.Close()
+            Using AccessConnection As New OleDbConnection(AccessConnectionString)
+                '创建数据库连接
+                AccessConnection.Open()              '打开数据库
+                AccessCommand = New OleDbCommand(strSQL, AccessConnection)
+                AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
+                AccessCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "DelNode")
         End Try
@@ -456,13 +471,13 @@ Partial Public Class Main_Form
             Dim AccessCommand As OleDbCommand
             Dim strSQL As String
             strSQL = "DELETE FROM 书签 WHERE 节点=?"
-            Dim AccessConnection As New OleDbConnection(AccessConnectionString)
-            '创建数据库连接
-            AccessConnection.Open()              '打开数据库
-            AccessCommand = New OleDbCommand(strSQL, AccessConnection)
-            AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
-            AccessCommand.ExecuteNonQuery()
-            AccessConnection.Close()
+            Using AccessConnection As New OleDbConnection(AccessConnectionString)
+                '创建数据库连接
+                AccessConnection.Open()              '打开数据库
+                AccessCommand = New OleDbCommand(strSQL, AccessConnection)
+                AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
+                AccessCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "DelNodeMark")
         End Try
@@ -470,13 +485,13 @@ Partial Public Class Main_Form
             Dim AccessCommand As OleDbCommand
             Dim strSQL As String
             strSQL = "DELETE FROM 图库 WHERE 节点=?"
-            Dim AccessConnection As New OleDbConnection(AccessConnectionString)
-            '创建数据库连接
-            AccessConnection.Open()              '打开数据库
-            AccessCommand = New OleDbCommand(strSQL, AccessConnection)
-            AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
-            AccessCommand.ExecuteNonQuery()
-            AccessConnection.Close()
+            Using AccessConnection As New OleDbConnection(AccessConnectionString)
+                '创建数据库连接
+                AccessConnection.Open()              '打开数据库
+                AccessCommand = New OleDbCommand(strSQL, AccessConnection)
+                AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
+                AccessCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "DelNodePic")
         End Try
@@ -543,22 +558,23 @@ Partial Public Class Main_Form
         For index As Integer = 0 To FileName.Count - 1 Step 1
             If index <= ProgressBar_Con.Maximum Then ProgressBar_Con.Value = index
             Try
-                Dim AccessConnection As New OleDbConnection(AccessConnectionString)
-                '创建数据库连接
-                AccessConnection.Open()              '打开数据库
-                Dim PicName As String = FileName(index)
-                Dim RichPicBytes As Byte() = My.Computer.FileSystem.ReadAllBytes(PicName)
-                Dim strSQL As String = "INSERT INTO 图库(节点,图片) VALUES(?,?)"
-                Dim AccessCommand As New OleDbCommand(strSQL, AccessConnection)
-                ' OLE DB binds values to the ? marks by position and ignores the names, so the
-                ' node id must be added before the picture bytes to match the order 节点,图片.
-                AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
-                AccessCommand.Parameters.Add(New OleDbParameter)
-                ' The parameter is added without a type, so its type follows the byte array value.
-                ' The whole file goes into one row unchanged.
-                AccessCommand.Parameters(1).Value = RichPicBytes
-                AccessCommand.ExecuteNonQuery()
-                AccessConnection.Close()
+                Using AccessConnection As New OleDbConnection(AccessConnectionString)
+                    '创建数据库连接
+                    AccessConnection.Open()              '打开数据库
+                    Dim PicName As String = FileName(index)
+                    Dim RichPicBytes As Byte() = My.Computer.FileSystem.ReadAllBytes(PicName)
+                    Dim strSQL As String = "INSERT INTO 图库(节点,图片) VALUES(?,?)"
+                    Dim AccessCommand As New OleDbCommand(strSQL, AccessConnection)
+                    ' OLE DB binds values to the ? marks by position and ignores the names, so
+                    ' the node id must be added before the picture bytes to match the order
+                    ' 节点,图片.
+                    AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
+                    AccessCommand.Parameters.Add(New OleDbParameter)
+                    ' The parameter is added without a type, so its type follows the byte array
+                    ' value. The whole file goes into one row unchanged.
+                    AccessCommand.Parameters(1).Value = RichPicBytes
+                    AccessCommand.ExecuteNonQuery()
+                End Using
             Catch ex As Exception
                 MsgBox(ex.Message, , "AddPic")
             End Try
@@ -570,13 +586,13 @@ Partial Public Class Main_Form
             ' This marks the record as having pictures once per call, after the loop, whatever
             ' number of the inserts above went through.
             strSQL = "UPDATE 记录 SET 照片=1" & " WHERE 编号=?"
-            Dim AccessConnection As New OleDbConnection(AccessConnectionString)
-            '创建数据库连接
-            AccessConnection.Open()              '打开数据库
-            AccessCommand = New OleDbCommand(strSQL, AccessConnection)
-            AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
-            AccessCommand.ExecuteNonQuery()
-            AccessConnection.Close()
+            Using AccessConnection As New OleDbConnection(AccessConnectionString)
+                '创建数据库连接
+                AccessConnection.Open()              '打开数据库
+                AccessCommand = New OleDbCommand(strSQL, AccessConnection)
+                AccessCommand.Parameters.AddWithValue("@NodeID", NodeID)
+                AccessCommand.ExecuteNonQuery()
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "AddPic")
         End Try

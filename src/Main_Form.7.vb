@@ -72,6 +72,7 @@ Partial Public Class Main_Form
                 Dim DSADAP As New DataSet
 
                 ADAP.Fill(DSADAP)
+                Conn.Close()
                 If DSADAP.Tables(0).Rows.Count = 0 Then Exit Sub
                 ' Moving the pointer over the left third steps forward through the node's
                 ' pictures. The index wraps to 0 after the last row, so 3 pictures cycle 0, 1, 2,
@@ -85,9 +86,10 @@ Partial Public Class Main_Form
                 PicID = DSADAP.Tables(0).Rows(PicIndex).Item(0)
                 Dim ImageBytes As Object = DSADAP.Tables(0).Rows(PicIndex).Item(2)
                 ' GDI+ needs the stream to stay open for as long as the image is used, so the
-                ' MemoryStream is not disposed here.
+                ' MemoryStream is not disposed here. The picture shown before is let go.
+                Dim Shown As Image = PictureNode.Image
                 PictureNode.Image = Image.FromStream(New MemoryStream(ImageBytes, True), True)
-                Conn.Close()
+                If Shown IsNot Nothing Then Shown.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message, , sender.Text)
             End Try
@@ -102,6 +104,7 @@ Partial Public Class Main_Form
                 Dim DSADAP As New DataSet
 
                 ADAP.Fill(DSADAP)
+                Conn.Close()
                 If DSADAP.Tables(0).Rows.Count = 0 Then Exit Sub
                 ' Moving the pointer over the right third steps backward, wrapping from 0 to the
                 ' last row.
@@ -111,8 +114,9 @@ Partial Public Class Main_Form
                 End If
                 PicID = DSADAP.Tables(0).Rows(PicIndex).Item(0)
                 Dim ImageBytes As Object = DSADAP.Tables(0).Rows(PicIndex).Item(2)
+                Dim Shown As Image = PictureNode.Image
                 PictureNode.Image = Image.FromStream(New MemoryStream(ImageBytes, True), True)
-                Conn.Close()
+                If Shown IsNot Nothing Then Shown.Dispose()
             Catch ex As Exception
                 MsgBox(ex.Message, , sender.Text)
             End Try
@@ -216,13 +220,13 @@ Partial Public Class Main_Form
                 Conn.Close()
                 Dim DSADAP As New DataSet
                 ADAP.Fill(DSADAP)
+                If DSADAP.Tables(0).Rows.Count = 0 Then Exit Sub
 
                 ProgressBar_Con.Width = TackPlace.Width()
                 RichTextStatu.Visible = False
                 ProgressBar_Con.Visible = True
                 Refresh()
 
-                If DSADAP.Tables(0).Rows.Count = 0 Then Exit Sub
                 ' With 5 pictures the bar runs from 0 to 4, matching the loop index.
                 ProgressBar_Con.Maximum = DSADAP.Tables(0).Rows.Count - 1
                 For i = 0 To DSADAP.Tables(0).Rows.Count - 1
@@ -232,6 +236,7 @@ Partial Public Class Main_Form
                     ' The files are named after the node text plus the row index, for example
                     ' Name0.jpg, Name1.jpg. A file with the same name is replaced.
                     PI.Save(Path.Combine(NPath, Dir_TreeView.SelectedNode.Text & i & ".jpg"))
+                    PI.Dispose()
                 Next
                 ProgressBar_Con.Value = 0
                 RichTextStatu.Visible = True
@@ -394,10 +399,12 @@ Partial Public Class Main_Form
     End Sub
 
     Public Sub CloseDB()
-        ' Note.ldb is the lock file of the open database. Pooled connections are released until
-        ' the file disappears. The loop returns only once it is gone, and an error shows a message
-        ' and tries again.
-        Do While File.Exists(My.Application.Info.DirectoryPath & "\Note.ldb")
+        ' The .ldb of the same name is the lock file of the open database. Pooled connections are
+        ' released until the file disappears, ten times at most: a lock that another program
+        ' holds stays. An error shows a message and ends the tries.
+        Dim Tries As Integer
+        Do While File.Exists(My.Application.Info.DirectoryPath & "\" & AccessDB & ".ldb") And Tries < 10
+            Tries += 1
             Try
                 Dim TestConn As New OleDb.OleDbConnection(AccessConnectionString)
                 TestConn.Open()
@@ -405,6 +412,7 @@ Partial Public Class Main_Form
                 OleDb.OleDbConnection.ReleaseObjectPool()
             Catch ex As Exception
                 MsgBox(ex.Message)
+                Exit Do
             End Try
         Loop
     End Sub
@@ -446,8 +454,8 @@ Partial Public Class Main_Form
             Cursor = Cursors.Default
             MsgBox("你将原数据库从" & Format(A, ".00") & "M压缩到了" & Format(B, ".00") & "M", , "压缩成功")
         Catch ex As Exception
-            ' Access is quit on failure too, so no instance stays running.
-            AC.Quit()
+            ' Access is quit on failure too (unless it already was), so no instance stays running.
+            If AC IsNot Nothing Then AC.Quit()
             AC = Nothing
             Cursor = Cursors.Default
             MsgBox(ex.Message)

@@ -21,6 +21,8 @@ Partial Public Class Main_Form
             myRequest.KeepAlive = False
             Dim sr As New StreamReader(myResponse.GetResponseStream, System.Text.Encoding.UTF8)
             Dim retString As String = sr.ReadToEnd
+            sr.Close()
+            myResponse.Close()
             Dim NewUp As String
             Dim UpInfo As String
             Dim NewLink As String
@@ -130,8 +132,8 @@ Partial Public Class Main_Form
 
     '时间/日期
     Private Sub 时间_Tool_Click(sender As System.Object, e As System.EventArgs) Handles 时间_Tool.Click
-        ' "hh" is the 12-hour clock with no AM/PM, so 14:05 is inserted as "02:05".
-        ConText.SelectedText = Format(Now(), "hh:mm")
+        ' "HH" is the 24-hour clock, so 14:05 is inserted as "14:05".
+        ConText.SelectedText = Format(Now(), "HH:mm")
     End Sub
 
     Private Sub 日期_Tool_Click(sender As System.Object, e As System.EventArgs) Handles 日期_Tool.Click
@@ -139,7 +141,7 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub 日期时间_Tool_Click(sender As System.Object, e As System.EventArgs) Handles 日期时间_Tool.Click
-        ConText.SelectedText = Format(Now(), "yy-MM-dd hh:mm")
+        ConText.SelectedText = Format(Now(), "yy-MM-dd HH:mm")
     End Sub
 
     '插入图片
@@ -221,12 +223,12 @@ Partial Public Class Main_Form
             ' OLE DB matches "?" by position, so the parameter name below is ignored. PicID is an
             ' Integer joined into the text.
             Dim Sql As String = "UPDATE 图库 SET 介绍= ? WHERE 编号= " & PicID
-            Dim Conn As New OleDbConnection(AccessConnectionString)
-            Conn.Open()
-            Dim Comm As New OleDbCommand(Sql, Conn)
-            Comm.Parameters.AddWithValue("@介绍", ConText.Text)
-            Comm.ExecuteNonQuery()
-            Conn.Close()
+            Using Conn As New OleDbConnection(AccessConnectionString)
+                Conn.Open()
+                Dim Comm As New OleDbCommand(Sql, Conn)
+                Comm.Parameters.AddWithValue("@介绍", ConText.Text)
+                Comm.ExecuteNonQuery()
+            End Using
             ' The editor's text is now the description, not the note's text to save.
             RichText = False
             IntroShown = True
@@ -244,7 +246,7 @@ Partial Public Class Main_Form
             '查看节点介绍
             If 查看简介VToolStripMenuItem.Checked = True Then
                 GetIntro()
-            Else
+            ElseIf Dir_TreeView.SelectedNode IsNot Nothing Then
                 ' When the toggle is off, the node's own content is loaded back.
                 ReadNode(Dir_TreeView.SelectedNode.Name)
             End If
@@ -259,20 +261,20 @@ Partial Public Class Main_Form
         If ConBoder.SplitterDistance <= 25 Then ConBoder.SplitterDistance = CInt(ConBoder.Height / 4)
         Try
             Dim Sql As String = "SELECT * FROM 图库 WHERE 编号= " & PicID
-            Dim Conn As New OleDbConnection(AccessConnectionString)
-            Conn.Open()
-            Dim DapterCon As New OleDb.OleDbDataAdapter(Sql, Conn)
-            Dim Intro As New DataSet()
-            DapterCon.Fill(Intro)
-            ' With no matching row, the editor keeps its current text.
-            If Intro.Tables(0).Rows.Count = 0 Then Exit Sub '图片未找到
-            ' The fourth column is read by position, so changing the table's column order changes
-            ' what is shown.
-            IntroShown = True
-            ConText.Text = Intro.Tables(0).Rows(0).Item(3).ToString
-            ' The description is not the note's text, so it is not flagged for saving.
-            RichText = False
-            Conn.Close()
+            Using Conn As New OleDbConnection(AccessConnectionString)
+                Conn.Open()
+                Dim DapterCon As New OleDb.OleDbDataAdapter(Sql, Conn)
+                Dim Intro As New DataSet()
+                DapterCon.Fill(Intro)
+                ' With no matching row, the editor keeps its current text.
+                If Intro.Tables(0).Rows.Count = 0 Then Exit Sub '图片未找到
+                ' The fourth column is read by position, so changing the table's column order
+                ' changes what is shown.
+                IntroShown = True
+                ConText.Text = Intro.Tables(0).Rows(0).Item(3).ToString
+                ' The description is not the note's text, so it is not flagged for saving.
+                RichText = False
+            End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "GetIntro")
         End Try

@@ -81,8 +81,12 @@ Public Class DatabaseTests
     Sub PasswordIsChangedOnlyWithTheOldOneAndThenCleared()
         OnUI(Sub()
                  Dim main = StartProgram()
+                 ' A lock file that another program keeps doesn't hold the dialog back for ever.
+                 Dim lock As String = Path.Combine(ProgramDir, "Note.ldb")
+                 File.WriteAllText(lock, "")
                  AnswerPassword("", "abc")
                  main.修改密码Tool.PerformClick()
+                 File.Delete(lock)
                  AnswerPassword("abc", "xyz")
                  main.修改密码Tool.PerformClick()
                  Assert.EndsWith(main.AccessPassStr & "xyz", main.AccessConnectionString)
@@ -125,6 +129,13 @@ Public Class DatabaseTests
                  Assert.Equal({"留下"}, Query("SELECT 节点 FROM 记录").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
                  Assert.Equal(before, New FileInfo(Path.Combine(trash, "Trash", "files", "Note.mdb")).Length)
                  Assert.True(File.Exists(Path.Combine(trash, "Trash", "info", "Note.mdb.trashinfo")))
+                 ' When the old file can't go to the trash, it stays and the failure is reported.
+                 Environment.SetEnvironmentVariable("XDG_DATA_HOME", Path.Combine(ProgramDir, "Note.sql", "data"))
+                 said = AnswerMessage(DialogResult.OK)
+                 main.压缩数据Tool.PerformClick()
+                 Environment.SetEnvironmentVariable("XDG_DATA_HOME", trash)
+                 Assert.Single(said)
+                 Assert.Equal({"留下"}, Query("SELECT 节点 FROM 记录").Rows.Cast(Of DataRow).Select(Function(r) r(0)))
              End Sub)
     End Sub
 

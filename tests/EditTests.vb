@@ -93,6 +93,14 @@ Public Class EditTests
                  main.ConText.Text = "说" & ChrW(&H201C) & "好" & ChrW(&H201D)
                  main.中英标点转换MenuItem.PerformClick()
                  Assert.Equal("说""好""", main.ConText.Text)
+                 ' Bold text stays bold both ways.
+                 main.ConText.Rtf = "{\rtf1\ansi\deff0{\fonttbl{\f0 Arial;}}\f0\b \u20320?\u22909?\b0 \u65292?\u19990?\par}"
+                 main.中英标点转换MenuItem.PerformClick()
+                 Assert.Equal("你好,世", main.ConText.Text.TrimEnd())
+                 main.英中标点转换MenuItem.PerformClick()
+                 Assert.Equal("你好，世", main.ConText.Text.TrimEnd())
+                 main.ConText.Select(0, 2)
+                 Assert.True(main.ConText.SelectionFont.Bold)
              End Sub)
     End Sub
 
@@ -144,9 +152,9 @@ Public Class EditTests
         OnUI(Sub()
                  Dim main = StartProgram()
                  main.ConText.Text = ""
-                 Dim before As String = Format(Now, "hh:mm")
+                 Dim before As String = Format(Now, "HH:mm")
                  main.时间_Tool.PerformClick()
-                 Assert.Contains(main.ConText.Text, {before, Format(Now, "hh:mm")})
+                 Assert.Contains(main.ConText.Text, {before, Format(Now, "HH:mm")})
                  main.ConText.Text = ""
                  before = Format(Now, "yy-MM-dd")
                  main.日期_Tool.PerformClick()
