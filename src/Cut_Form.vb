@@ -99,7 +99,7 @@ Public Class Cut_Form
         Me.Close()
     End Sub
 
-    Private Sub TextBox_NCount_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_Num.KeyPress
+    Private Sub TextBox_Num_KeyPress(ByVal sender As System.Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_Num.KeyPress
         If Char.IsDigit(e.KeyChar) = True Or e.KeyChar = Chr(Keys.Back) Then
             e.Handled = False
         Else

@@ -39,7 +39,7 @@ Partial Public Class Main_Form
         Me.Cursor = Cursors.Arrow
     End Sub
     '粘贴
-    Private Sub 粘贴VCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 粘贴PToolStripMenuItem.Click, 粘贴_Tool.Click, 粘贴PToolStripButton.Click
+    Private Sub 粘贴PToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 粘贴PToolStripMenuItem.Click, 粘贴_Tool.Click, 粘贴PToolStripButton.Click
         ConText.Paste()
     End Sub
     '粘贴文本
@@ -47,15 +47,15 @@ Partial Public Class Main_Form
         ConText.SelectedText = Clipboard.GetText()
     End Sub
     '复制
-    Private Sub 复制CCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制CToolStripMenuItem.Click, 复制_Tool.Click, 复制CToolStripButton.Click
+    Private Sub 复制CToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 复制CToolStripMenuItem.Click, 复制_Tool.Click, 复制CToolStripButton.Click
         ConText.Copy()
     End Sub
     '全选
-    Private Sub 全选ACToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全选AToolStripMenuItem.Click, 全选_Tool.Click
+    Private Sub 全选AToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 全选AToolStripMenuItem.Click, 全选_Tool.Click
         ConText.SelectAll()
     End Sub
     '剪切
-    Private Sub 剪切XCToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 剪切TToolStripMenuItem.Click, 剪切_Tool.Click, 剪切UToolStripButton.Click
+    Private Sub 剪切TToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 剪切TToolStripMenuItem.Click, 剪切_Tool.Click, 剪切UToolStripButton.Click
         ConText.Cut()
     End Sub
     '替换
@@ -136,7 +136,7 @@ Partial Public Class Main_Form
             Dir_TreeView.SelectedNode = Dir_TreeView.SelectedNode.PrevVisibleNode
         End If
     End Sub
-    Private Sub NodeFro_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NodeNex.Click
+    Private Sub NodeNex_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles NodeNex.Click
         If TabControl1.SelectedIndex <> 0 Then Exit Sub
         If Dir_TreeView.SelectedNode.NextVisibleNode IsNot Nothing Then
             Dir_TreeView.SelectedNode = Dir_TreeView.SelectedNode.NextVisibleNode
@@ -296,7 +296,7 @@ Partial Public Class Main_Form
     End Sub
 #End Region
 #Region "转换"
-    Private Sub 转换代码格式MenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 转换文本编码MenuItem.Click
+    Private Sub 转换文本编码MenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 转换文本编码MenuItem.Click
         ' Toggles between rendering RTF and showing its source. Text that starts with "{\rtf1" is
         ' loaded as formatted content, and anything else is replaced by its own RTF markup.
         If ConText.Text.StartsWith("{\rtf1") Then
@@ -361,7 +361,7 @@ Partial Public Class Main_Form
     End Sub
 #End Region
 #Region "合并分割"
-    Private Sub 合并记录EN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 合并子级EN.Click
+    Private Sub 合并子级EN_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 合并子级EN.Click
         Try
             ProgressBar_Con.Width = TackPlace.Width
             TackPlace.Visible = False

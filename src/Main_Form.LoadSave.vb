@@ -295,7 +295,7 @@ Partial Public Class Main_Form
         Status_CurNode.Text = "当前:" & Dir_TreeView.SelectedNode.Text & " (" & Dir_TreeView.SelectedNode.Nodes.Count & PicCStr & ")"
     End Sub
 
-    Private Sub Richtextbox1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ConText.DragDrop
+    Private Sub ConText_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles ConText.DragDrop
         Try
             Dim MyFiles() As String
             ' Assign the files to an array.  

@@ -196,7 +196,7 @@ Partial Public Class Main_Form
         If Not e.CancelEdit Then Status_CurNode.Text = Status_CurNode.Text.Replace(e.Node.Text, e.Label)
     End Sub
 
-    Private Sub TreeView1_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles Dir_TreeView.ItemDrag
+    Private Sub Dir_TreeView_ItemDrag(ByVal sender As Object, ByVal e As System.Windows.Forms.ItemDragEventArgs) Handles Dir_TreeView.ItemDrag
         ' Moving needs Ctrl held. Without it the drag starts with no allowed effect, so the drop
         ' is refused.
         If My.Computer.Keyboard.CtrlKeyDown Then
@@ -213,13 +213,13 @@ Partial Public Class Main_Form
 
     End Sub
 
-    Private Sub TreeView1_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Dir_TreeView.DragEnter
+    Private Sub Dir_TreeView_DragEnter(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Dir_TreeView.DragEnter
         If Dir_TreeView.Focused Then
             e.Effect = DragDropEffects.Move
         End If
     End Sub
 
-    Private Sub TreeView1_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Dir_TreeView.DragDrop
+    Private Sub Dir_TreeView_DragDrop(ByVal sender As Object, ByVal e As System.Windows.Forms.DragEventArgs) Handles Dir_TreeView.DragDrop
         Dim localPos As Point = Dir_TreeView.PointToClient(New Point(e.X, e.Y))
 
         Dim destinationNode As TreeNode = Dir_TreeView.GetNodeAt(localPos.X, localPos.Y)
@@ -339,7 +339,7 @@ Partial Public Class Main_Form
         Next
     End Sub
 
-    Private Sub 新建目录ND_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建目录NM.Click
+    Private Sub 新建目录NM_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 新建目录NM.Click
         Dim Dir As String
         If Dir_TreeView.SelectedNode.Parent Is Nothing Then
             Dir = "烂笔头"

@@ -302,7 +302,7 @@ Partial Public Class Main_Form
         ' Double-clicking collapses the left panel, giving the picture the full width.
         ConBoder.SplitterDistance = 0
     End Sub
-    Private Sub PictureNodeR_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureNode.MouseMove
+    Private Sub PictureNode_Pan_MouseMove(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles PictureNode.MouseMove
         If e.Button <> Windows.Forms.MouseButtons.Left Then Exit Sub
         ' Panning applies only while the picture is larger than the panel in some direction.
         If PictureNode.Width <= ConBoder.Panel2.Width And PictureNode.Height <= ConBoder.Panel2.Height Then Exit Sub
@@ -370,12 +370,12 @@ Partial Public Class Main_Form
     End Sub
 
 
-    Private Sub PictureNodeR_Click(sender As System.Object, e As System.EventArgs) Handles PictureNode.Click
+    Private Sub PictureNode_Focus_Click(sender As System.Object, e As System.EventArgs) Handles PictureNode.Click
         ' MouseWheel goes to the focused control, so clicking gives the picture focus for wheel
         ' zoom.
         PictureNode.Focus()
     End Sub
-    Private Sub MainFormR_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
+    Private Sub PictureNode_Fit_Load(ByVal sender As Object, ByVal e As EventArgs) Handles MyBase.Load
         PictureNode.Top = 0
         PictureNode.Left = 0
         ' Loading, resizing and moving a splitter all refit the picture to the panel, which

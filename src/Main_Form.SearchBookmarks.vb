@@ -109,7 +109,7 @@ Partial Public Class Main_Form
         If e.Node Is Search_TreeView.Nodes(0) Then Exit Sub
         FindNode(e.Node.Name)
     End Sub
-    Private Sub TextBox1_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FindText.Click
+    Private Sub TextBox_FindText_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles TextBox_FindText.Click
         TextBox_FindText.SelectAll()
     End Sub
     Private Sub TextBox_FindText_KeyPress(ByVal sender As Object, ByVal e As System.Windows.Forms.KeyPressEventArgs) Handles TextBox_FindText.KeyPress

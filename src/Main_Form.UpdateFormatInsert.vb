@@ -104,13 +104,13 @@ Partial Public Class Main_Form
     End Sub
 
     '快捷键
-    Private Sub Form1_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HotKey_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Hotkey id 1 with no modifiers binds plain F4. The same handle and id must be used to
         ' unregister it.
         RegisterHotKey(Me.Handle, 1, 0, Keys.F4)
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
+    Private Sub HotKey_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles Me.FormClosed
         ' This releases F4 for other programs once the window is gone.
         UnRegisterHotKey(Me.Handle, 1)
     End Sub
@@ -239,7 +239,7 @@ Partial Public Class Main_Form
         End Try
     End Sub
 
-    Private Sub 查看简介VToolStripMnuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 查看简介VToolStripMenuItem.Click
+    Private Sub 查看简介VToolStripMenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 查看简介VToolStripMenuItem.Click
         ' Only the first tab shows picture descriptions; other tabs ignore the toggle.
         If TabControl1.SelectedIndex <> 0 Then
         Else

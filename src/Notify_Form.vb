@@ -44,7 +44,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         ' 当前没有运行实例
         Return False
     End Function
-    Private Sub Form_Notify_Shown(sender As Object, e As EventArgs) Handles Me.Shown
+    Private Sub Notify_Form_Shown(sender As Object, e As EventArgs) Handles Me.Shown
         ' The state is saved as the FormWindowState integer, where 0 is Normal. Size is restored
         ' only for Normal, so a maximized or minimized window keeps the bounds Windows gives it.
         Main_Form.WindowState = GetSetting("MyNote", "FormSize", "State", 0)
@@ -63,7 +63,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         Help_Form.ShowDialog()
     End Sub
 
-    Private Sub Form_Notify_Load(sender As Object, e As EventArgs) Handles Me.Load
+    Private Sub Notify_Form_Load(sender As Object, e As EventArgs) Handles Me.Load
         '窗体运行
         If RunningInstance() Then
             ' A second copy exits here. The script presses F4, which is hotkey 1 of the running
@@ -96,7 +96,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         End If
     End Sub
 
-    Private Sub Form1_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+    Private Sub HotKey_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Ids 1–5 must match the WndProc branches and the UnRegisterHotKey calls. Modifier 0 means
         ' no modifier and 2 means MOD_CONTROL.
         RegisterHotKey(Me.Handle, 1, 0, Keys.F4) ' 按下 F4
@@ -106,7 +106,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         RegisterHotKey(Me.Handle, 5, 2, Keys.D4) ' 按下 “CTRL+4”
     End Sub
 
-    Private Sub Form1_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
+    Private Sub HotKey_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
         UnRegisterHotKey(Me.Handle, 1)
         UnRegisterHotKey(Me.Handle, 2)
         UnRegisterHotKey(Me.Handle, 3)
@@ -189,7 +189,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
 
     Private Sub Notify_退出程序_Click(sender As Object, e As EventArgs) Handles Notify_退出程序.Click
         ' Settings are written only here, before End. The keys must match the ones read in
-        ' Form_Notify_Shown.
+        ' Notify_Form_Shown.
         SaveSetting("MyNote", "TextMark", "LastText", Main_Form.ConText.SelectionStart)
         SaveSetting("MyNote", "FormTop", "TopMost", Main_Form.TopMost)
         SaveSetting("MyNote", "FormSize", "Width", Main_Form.Width)

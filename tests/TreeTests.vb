@@ -154,7 +154,7 @@ Public Class TreeTests
                  Dim note As TreeNode = main.Dir_TreeView.Nodes(0).Nodes(0)
                  main.Dir_TreeView.SelectedNode = note
                  Dim at As Point = main.Dir_TreeView.PointToScreen(target.Bounds.Location + New Size(2, 2))
-                 Raise(main, "TreeView1_DragDrop", main.Dir_TreeView, New DragEventArgs(New DataObject(note), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move))
+                 Raise(main, "Dir_TreeView_DragDrop", main.Dir_TreeView, New DragEventArgs(New DataObject(note), 0, at.X, at.Y, DragDropEffects.Move, DragDropEffects.Move))
                  Assert.Equal(target.Name, Query("SELECT 目录 FROM 记录 WHERE 编号=?", CInt(note.Name)).Rows(0)(0))
                  Assert.Equal({target.Text}, main.Dir_TreeView.Nodes(0).Nodes.Cast(Of TreeNode).Select(Function(n) n.Text))
                  Assert.NotNull(Child(Child(target, note.Text), "附注"))
