@@ -36,14 +36,14 @@ Public Class Cut_Form
                     Cut_Files_Num += 1
                     ' The number is zero-padded to the digit count of ProgressBar1.Maximum, e.g.
                     ' Maximum 250 and entry 7 give "007".
-                    Dim strTmp As String = StrDup(CStr(ProgressBar1.Maximum).Length - CStr(Cut_Files_Num).Length, "0") & Cut_Files_Num
+                    Dim Cut_NumText As String = StrDup(CStr(ProgressBar1.Maximum).Length - CStr(Cut_Files_Num).Length, "0") & Cut_Files_Num
 
                     Cut_Files_Name = Cut_Files_Text.Split(vbLf)(0).Trim(vbLf)
                     Do While (Cut_Files_Name <> Cut_Files_Name.Trim(" "c).Trim("　"c)) '字符转换的经典写法
                         Cut_Files_Name = Cut_Files_Name.Trim(" "c).Trim("　"c)
                     Loop
                     If CheckBox_WID.Checked = True Then
-                        Cut_Files_Name = strTmp & " " & Cut_Files_Name
+                        Cut_Files_Name = Cut_NumText & " " & Cut_Files_Name
                     End If
                     ' Every double quote is stored as the literal word 双引号.
                     Cut_Files_Text = Cut_Files_Text.Replace("""", "双引号")
@@ -62,18 +62,17 @@ Public Class Cut_Form
                 ' The last line always flushes what is left, whatever its line count.
                 If i = Cut_Array.Length - 1 Then
                     Cut_Files_Num += 1
-                    Dim strTmp As String = StrDup(CStr(ProgressBar1.Maximum).Length - CStr(Cut_Files_Num).Length, "0") & Cut_Files_Num
+                    Dim Cut_NumText As String = StrDup(CStr(ProgressBar1.Maximum).Length - CStr(Cut_Files_Num).Length, "0") & Cut_Files_Num
 
                     Cut_Files_Name = Cut_Files_Text.Split(vbLf)(0).Trim(vbLf)
                     Do While (Cut_Files_Name <> Cut_Files_Name.Trim(" "c).Trim("　"c)) '字符转换的经典写法
                         Cut_Files_Name = Cut_Files_Name.Trim(" "c).Trim("　"c)
                     Loop
                     If CheckBox_WID.Checked = True Then
-                        Cut_Files_Name = strTmp & " " & Cut_Files_Name
+                        Cut_Files_Name = Cut_NumText & " " & Cut_Files_Name
                     End If
                     Cut_Files_Text = Cut_Files_Text.Replace("""", "双引号")
                     Cut_Files_NodeName = Main_Form.Dir_TreeView.SelectedNode.Name
-                    Dim Files_Path As String = Main_Form.Dir_TreeView.SelectedNode.FullPath & "\" & Cut_Files_Name
                     Main_Form.AddNode(Cut_Files_NodeName, Cut_Files_Name, True, Cut_Files_Text, 2, 5)
                 End If
             End If

@@ -241,7 +241,7 @@ Partial Public Class Main_Form
 #Region "循环照片"
     Private Sub TabControl1_SelectedIndexChanged(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles TabControl1.SelectedIndexChanged
         ' Switching tabs resets the change flag before another record is loaded.
-        RichText = False
+        NoteChanged = False
         Select Case TabControl1.SelectedIndex
             Case 0
                 还原ToolStripButton_Click(sender, e)

@@ -52,7 +52,7 @@ Partial Public Class Main_Form
                 DBConnection.Open()
                 DBConnection.Close()
             Catch ex As Exception
-                Pass_Form.T1()
+                Pass_Form.ClearFields()
                 Pass_Form.Label1.Text = "请输入密码："
                 Pass_Form.Text = AccessDB
                 Pass_Form.ShowDialog()
@@ -129,7 +129,7 @@ Partial Public Class Main_Form
             DBConnection.Open()
             DBConnection.Close()
         Catch ex As Exception
-            Pass_Form.T1()
+            Pass_Form.ClearFields()
             Pass_Form.Label1.Text = "请输入密码："
             Pass_Form.Text = "密码"
             Pass_Form.ShowDialog()
@@ -281,7 +281,7 @@ Partial Public Class Main_Form
             temp.Text = ConText.Text
             ConText.Rtf = temp.Rtf
             ' Marks the note as changed so the stripped version gets saved.
-            RichText = True
+            NoteChanged = True
         End If
     End Sub
 
@@ -365,7 +365,7 @@ Partial Public Class Main_Form
 
         ' The zoom and format flags above are written on every save. The text itself is written
         ' only when it has changed.
-        If RichText = False Then Exit Sub
+        If NoteChanged = False Then Exit Sub
         Try
             Dim SaveText As String
             Dim Text As String
@@ -439,21 +439,21 @@ Partial Public Class Main_Form
     End Sub
 
     Private Sub ConText_TextChanged(sender As Object, e As EventArgs) Handles ConText.TextChanged
-        If TabControl1.SelectedIndex = 0 And Not IntroShown Then RichText = True
+        If TabControl1.SelectedIndex = 0 And Not IntroShown Then NoteChanged = True
         If 清除格式_ToolStrip.Checked Then
             ' In plain mode the limit counts visible characters. In rich mode it counts RTF
             ' markup, which is usually far longer than the text.
             If ConText.Text.Length > 500000 Then
                 RichTextStatu.ForeColor = Color.Red
                 ' Clearing the dirty flag here is what keeps an oversized note from being written.
-                RichText = False
+                NoteChanged = False
             Else
                 RichTextStatu.ForeColor = Color.Black
             End If
         Else
             If ConText.Rtf.Length > 500000 Then
                 RichTextStatu.ForeColor = Color.Red
-                RichText = False
+                NoteChanged = False
             Else
                 RichTextStatu.ForeColor = Color.Black
             End If

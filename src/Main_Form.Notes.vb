@@ -1,6 +1,5 @@
 Imports System.Data.OleDb
 Imports System.Runtime.InteropServices
-Imports 图片处理
 Imports System.Threading
 Partial Public Class Main_Form
     Inherits System.Windows.Forms.Form
@@ -59,13 +58,13 @@ Partial Public Class Main_Form
             Dim sqlC As String = "SELECT * FROM 记录 WHERE 编号=?"
             Dim AccessConn As New OleDbConnection(AccessConnectionString)
             AccessConn.Open()
-            Dim AccessDB As New OleDbDataAdapter(sqlC, AccessConn)
-            AccessDB.SelectCommand.Parameters.AddWithValue("?", CInt(SNodeID))
+            Dim AccessAdapter As New OleDbDataAdapter(sqlC, AccessConn)
+            AccessAdapter.SelectCommand.Parameters.AddWithValue("?", CInt(SNodeID))
             ' Fill opens and closes a closed connection by itself, so closing it here does not
             ' stop the query.
             AccessConn.Close()
             Dim Accessds As New DataSet
-            AccessDB.Fill(Accessds)
+            AccessAdapter.Fill(Accessds)
             If Accessds.Tables(0).Rows.Count = 0 Then
                 Exit Sub
             End If
@@ -86,11 +85,11 @@ Partial Public Class Main_Form
                     Dim sqlP As String = "SELECT * FROM 图库 WHERE 节点=?"
                     Dim PicConn As New OleDbConnection(AccessConnectionString)
                     PicConn.Open()
-                    Dim PProDB2 As New OleDbDataAdapter(sqlP, PicConn)
-                    PProDB2.SelectCommand.Parameters.AddWithValue("?", SNodeID)
+                    Dim PicAdapter As New OleDbDataAdapter(sqlP, PicConn)
+                    PicAdapter.SelectCommand.Parameters.AddWithValue("?", SNodeID)
                     PicConn.Close()
                     Dim Picds As New DataSet
-                    PProDB2.Fill(Picds)
+                    PicAdapter.Fill(Picds)
                     If Picds.Tables(0).Rows.Count = 0 Then
                         Exit Try
                     End If
@@ -132,11 +131,11 @@ Partial Public Class Main_Form
             Dim sqlCP As String = "SELECT * FROM 图库 WHERE 节点=?"
             Dim AccessConn As New OleDbConnection(AccessConnectionString)
             AccessConn.Open()
-            Dim AccessDB As New OleDbDataAdapter(sqlCP, AccessConn)
-            AccessDB.SelectCommand.Parameters.AddWithValue("?", SNodeID)
+            Dim AccessAdapter As New OleDbDataAdapter(sqlCP, AccessConn)
+            AccessAdapter.SelectCommand.Parameters.AddWithValue("?", SNodeID)
             AccessConn.Close()
             Dim Accessds As New DataSet
-            AccessDB.Fill(Accessds)
+            AccessAdapter.Fill(Accessds)
             Dim PicCount As Integer = Accessds.Tables(0).Rows.Count
             If PicCount = 0 Then
                 Exit Try
@@ -149,9 +148,9 @@ Partial Public Class Main_Form
         End Try
 
         SetProcessWorkingSetSize()
-        ' BeforeSelect writes only while RichText is True. A note that has just been loaded is
+        ' BeforeSelect writes only while NoteChanged is True. A note that has just been loaded is
         ' therefore not written back unless something sets it again.
-        RichText = False       '在此次读取后选择节点时可以写入
+        NoteChanged = False       '在此次读取后选择节点时可以写入
 
     End Sub
 
@@ -168,15 +167,15 @@ Partial Public Class Main_Form
         Status_CurNode.Visible = False
         ProgressBar_Tree.Visible = True
 
-        Dim FieldName As String = e.Node.Name
+        Dim NodeID As String = e.Node.Name
         Try
             Dim sqlSTR As String = "UPDATE 记录 SET 节点=? WHERE 编号=?"
             Using AccessConn As New OleDbConnection(AccessConnectionString)
                 AccessConn.Open()
-                Dim NodeStatus As New OleDbCommand(sqlSTR, AccessConn)
-                NodeStatus.Parameters.AddWithValue("?", e.Label)
-                NodeStatus.Parameters.AddWithValue("?", CInt(FieldName))
-                NodeStatus.ExecuteNonQuery()
+                Dim AccessCommand As New OleDbCommand(sqlSTR, AccessConn)
+                AccessCommand.Parameters.AddWithValue("?", e.Label)
+                AccessCommand.Parameters.AddWithValue("?", CInt(NodeID))
+                AccessCommand.ExecuteNonQuery()
             End Using
         Catch ex As Exception
             Me.Cursor = Cursors.Default
@@ -281,10 +280,10 @@ Partial Public Class Main_Form
             Dim sqlSTR As String = "UPDATE 记录 SET 目录=? WHERE 编号=?"
             Dim AccessConn As New OleDbConnection(AccessConnectionString)
             AccessConn.Open()
-            Dim NodeMove As New OleDbCommand(sqlSTR, AccessConn)
-            NodeMove.Parameters.AddWithValue("?", If(NewDir, ""))
-            NodeMove.Parameters.AddWithValue("?", CInt(NodeID))
-            NodeMove.ExecuteNonQuery()
+            Dim AccessCommand As New OleDbCommand(sqlSTR, AccessConn)
+            AccessCommand.Parameters.AddWithValue("?", If(NewDir, ""))
+            AccessCommand.Parameters.AddWithValue("?", CInt(NodeID))
+            AccessCommand.ExecuteNonQuery()
             AccessConn.Close()
         Catch ex As Exception
             MsgBox(ex.Message, , "NodeMove")
@@ -315,11 +314,9 @@ Partial Public Class Main_Form
         End If
         Dim Node As String = "新记录"
 
-        Dim NPath As String = Dir & "\" & Node
-
         Dim FormatC As Boolean = False
         Dim NewRtf As New RichTextBox
-        NewRtf.Text = ""    '未执行已选择RichText赋值为false,是因为执行AddNode时选择了目录节点中TreeView_AfterSelect会连带执行此部份
+        NewRtf.Text = ""    '未执行已选择NoteChanged赋值为false,是因为执行AddNode时选择了目录节点中TreeView_AfterSelect会连带执行此部份
         ' The new note starts as the RTF of an empty box, which matches 格式 False (rich text).
         Dim Text As String = NewRtf.Rtf
         AddNode(Dir, Node, FormatC, Text, 2, 5) '新记录
@@ -350,7 +347,6 @@ Partial Public Class Main_Form
 
         ' Folders are stored with 格式 True and empty text, so ReadNode shows them as plain text.
         Dim FormatC As Boolean = True
-        Dim NewRtf As New RichTextBox
         Dim Text As String = ""
         AddNode(Dir, Node, FormatC, Text, 0, 1) '新目录
 
@@ -382,9 +378,9 @@ Partial Public Class Main_Form
         ' The root (level 0) has no record to save.
         If Dir_TreeView.SelectedNode.Level = 0 Then Exit Sub
         '判断笔记本是否更改，如有则保存
-        Dim FieldName As String = Dir_TreeView.SelectedNode.Name
-        Dim Contect As String
-        If Not RichText Then
+        Dim NodeID As String = Dir_TreeView.SelectedNode.Name
+        Dim Content As String
+        If Not NoteChanged Then
             Exit Sub
         End If
 
@@ -392,18 +388,18 @@ Partial Public Class Main_Form
             ' The checked state decides between plain text and RTF. It is also saved as 格式 below,
             ' so ReadNode restores the same mode.
             If 清除格式_ToolStrip.Checked Then
-                Contect = ConText.Text.Replace("""", "双引号")
+                Content = ConText.Text.Replace("""", "双引号")
             Else
-                Contect = ConText.Rtf.Replace("""", "双引号")
+                Content = ConText.Rtf.Replace("""", "双引号")
             End If
 
             Dim sqlSTR As String = "UPDATE 记录 SET 文本=? WHERE 编号=?"
             Using AccessConn As New OleDbConnection(AccessConnectionString)
                 AccessConn.Open()
-                Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
-                AddFirends.Parameters.AddWithValue("?", Contect)
-                AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
-                AddFirends.ExecuteNonQuery()
+                Dim AccessCommand As New OleDbCommand(sqlSTR, AccessConn)
+                AccessCommand.Parameters.AddWithValue("?", Content)
+                AccessCommand.Parameters.AddWithValue("?", CInt(NodeID))
+                AccessCommand.ExecuteNonQuery()
             End Using
         Catch ex As Exception
             MsgBox("保存记录出错" & vbNewLine & "信息：" & ex.Message, , "保存")
@@ -414,10 +410,10 @@ Partial Public Class Main_Form
             Dim sqlSTR As String = "UPDATE 记录 SET 格式=? WHERE 编号=?"
             Using AccessConn As New OleDbConnection(AccessConnectionString)
                 AccessConn.Open()
-                Dim AddFirends As New OleDbCommand(sqlSTR, AccessConn)
-                AddFirends.Parameters.AddWithValue("?", 清除格式_ToolStrip.Checked)
-                AddFirends.Parameters.AddWithValue("?", CInt(FieldName))
-                AddFirends.ExecuteNonQuery()
+                Dim AccessCommand As New OleDbCommand(sqlSTR, AccessConn)
+                AccessCommand.Parameters.AddWithValue("?", 清除格式_ToolStrip.Checked)
+                AccessCommand.Parameters.AddWithValue("?", CInt(NodeID))
+                AccessCommand.ExecuteNonQuery()
             End Using
         Catch ex As Exception
             MsgBox("保存记录格式出错" & vbNewLine & "信息：" & ex.Message, , "保存")

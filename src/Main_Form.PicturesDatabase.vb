@@ -5,14 +5,14 @@ Partial Public Class Main_Form
     Inherits System.Windows.Forms.Form
 
 
-    Public Sub DelPic(ByVal NodePath As String)
+    Public Sub DelPic(ByVal NodeID As String)
         Try
             Dim sql As String = "UPDATE 记录 SET 照片=0 WHERE 编号=?"
             Dim Conn As OleDb.OleDbConnection
             Conn = New OleDb.OleDbConnection(AccessConnectionString)
             Conn.Open()
             Dim cmd As New OleDb.OleDbCommand(sql, Conn)
-            cmd.Parameters.AddWithValue("?", NodePath)
+            cmd.Parameters.AddWithValue("?", NodeID)
             cmd.ExecuteNonQuery()
             Conn.Close()
         Catch ex As Exception
@@ -23,7 +23,7 @@ Partial Public Class Main_Form
     '删除照片
     Private Sub 清除照片DP_Click(sender As System.Object, e As System.EventArgs) Handles 清除照片DP.Click
         If MsgBox("确定删除？", MsgBoxStyle.OkCancel, "警告") = MsgBoxResult.Cancel Then Exit Sub
-        Dim NodePath As String = Dir_TreeView.SelectedNode.Name
+        Dim NodeID As String = Dir_TreeView.SelectedNode.Name
 
         ' Each step has its own Try, so the record's picture flag is still cleared if deleting the
         ' 图库 rows fails.
@@ -33,7 +33,7 @@ Partial Public Class Main_Form
             Conn = New OleDb.OleDbConnection(AccessConnectionString)
             Conn.Open()
             Dim cmd As New OleDb.OleDbCommand(sql, Conn)
-            cmd.Parameters.AddWithValue("?", NodePath)
+            cmd.Parameters.AddWithValue("?", NodeID)
 
             cmd.ExecuteNonQuery()
             Conn.Close()
@@ -46,19 +46,19 @@ Partial Public Class Main_Form
             Conn = New OleDb.OleDbConnection(AccessConnectionString)
             Conn.Open()
             Dim cmd As New OleDb.OleDbCommand(sql, Conn)
-            cmd.Parameters.AddWithValue("?", NodePath)
+            cmd.Parameters.AddWithValue("?", NodeID)
             cmd.ExecuteNonQuery()
             Conn.Close()
         Catch ex As Exception
             MsgBox(ex.Message, , sender.Text)
         End Try
-        ReadNode(NodePath)
+        ReadNode(NodeID)
     End Sub
 
     Private Sub PictureNode_Click(sender As System.Object, e As System.EventArgs) Handles PictureNode.Click
         ' Browsing by thirds is for the left button; a right click only opens the picture menu.
         If TypeOf e Is MouseEventArgs AndAlso CType(e, MouseEventArgs).Button = MouseButtons.Right Then Exit Sub
-        Dim NodePath As String = Dir_TreeView.SelectedNode.Name
+        Dim NodeID As String = Dir_TreeView.SelectedNode.Name
         ' The cursor is compared by reference with the shared Cursors instances that MouseMove
         ' assigns, so the pointer's position picks the browse direction.
         If PictureNode.Cursor Is System.Windows.Forms.Cursors.PanWest Then
@@ -68,7 +68,7 @@ Partial Public Class Main_Form
                 Conn = New OleDb.OleDbConnection(AccessConnectionString)
                 Conn.Open()
                 Dim ADAP As New OleDb.OleDbDataAdapter(sql, Conn)
-                ADAP.SelectCommand.Parameters.AddWithValue("?", NodePath)
+                ADAP.SelectCommand.Parameters.AddWithValue("?", NodeID)
                 Dim DSADAP As New DataSet
 
                 ADAP.Fill(DSADAP)
@@ -100,7 +100,7 @@ Partial Public Class Main_Form
                 Conn = New OleDb.OleDbConnection(AccessConnectionString)
                 Conn.Open()
                 Dim ADAP As New OleDb.OleDbDataAdapter(sql, Conn)
-                ADAP.SelectCommand.Parameters.AddWithValue("?", NodePath)
+                ADAP.SelectCommand.Parameters.AddWithValue("?", NodeID)
                 Dim DSADAP As New DataSet
 
                 ADAP.Fill(DSADAP)
@@ -164,7 +164,7 @@ Partial Public Class Main_Form
             ' The setting is saved only when the first tab is selected. The layout above is
             ' applied in either case.
             If TabControl1.SelectedIndex <> 0 Then Exit Sub
-            Dim NodePath As String = Dir_TreeView.SelectedNode.Name
+            Dim NodeID As String = Dir_TreeView.SelectedNode.Name
             Dim sql As String
             If PictureNode.SizeMode = PictureBoxSizeMode.Zoom Then
                 sql = "UPDATE 记录 SET 自动缩放=True WHERE 编号=?"
@@ -175,7 +175,7 @@ Partial Public Class Main_Form
             Conn = New OleDb.OleDbConnection(AccessConnectionString)
             Conn.Open()
             Dim cmd As New OleDb.OleDbCommand(sql, Conn)
-            cmd.Parameters.AddWithValue("?", NodePath)
+            cmd.Parameters.AddWithValue("?", NodeID)
             cmd.ExecuteNonQuery()
             Conn.Close()
         Catch ex As Exception
@@ -206,15 +206,15 @@ Partial Public Class Main_Form
             '设置文件夹对话框的说明文字
             AllFolderBrowser.Description = "选择保存的路径"
             If AllFolderBrowser.ShowDialog() = DialogResult.Cancel Then Exit Sub
-            Dim NPath As String = "" & AllFolderBrowser.SelectedPath
+            Dim NPath As String = AllFolderBrowser.SelectedPath
             Try
-                Dim NodePath As String = Dir_TreeView.SelectedNode.Name
+                Dim NodeID As String = Dir_TreeView.SelectedNode.Name
                 Dim sql As String = "SELECT * FROM 图库 WHERE 节点=?"
                 Dim Conn As OleDb.OleDbConnection
                 Conn = New OleDb.OleDbConnection(AccessConnectionString)
                 Conn.Open()
                 Dim ADAP As New OleDb.OleDbDataAdapter(sql, Conn)
-                ADAP.SelectCommand.Parameters.AddWithValue("?", NodePath)
+                ADAP.SelectCommand.Parameters.AddWithValue("?", NodeID)
                 ' Fill opens and closes a closed connection itself, so closing it here does not
                 ' stop the fill.
                 Conn.Close()
@@ -232,11 +232,11 @@ Partial Public Class Main_Form
                 For i = 0 To DSADAP.Tables(0).Rows.Count - 1
                     If i <= ProgressBar_Con.Maximum Then ProgressBar_Con.Value = i
                     Dim ImageBytes As Object = DSADAP.Tables(0).Rows(i).Item(2)
-                    Dim PI As Image = Image.FromStream(New MemoryStream(ImageBytes, True), True)
+                    Dim Picture As Image = Image.FromStream(New MemoryStream(ImageBytes, True), True)
                     ' The files are named after the node text plus the row index, for example
                     ' Name0.jpg, Name1.jpg. A file with the same name is replaced.
-                    PI.Save(Path.Combine(NPath, Dir_TreeView.SelectedNode.Text & i & ".jpg"))
-                    PI.Dispose()
+                    Picture.Save(Path.Combine(NPath, Dir_TreeView.SelectedNode.Text & i & ".jpg"))
+                    Picture.Dispose()
                 Next
                 ProgressBar_Con.Value = 0
                 RichTextStatu.Visible = True
@@ -332,7 +332,7 @@ Partial Public Class Main_Form
         sender.Cursor = System.Windows.Forms.Cursors.Default
         ' Wheel zoom resizes the control, so it needs Zoom mode. Setting Checked in code does not
         ' raise Click, so the saved auto-fit value stays unchanged.
-        If PictureNode.SizeMode <> PictureBoxSizeMode.Zoom Then PictureNode.SizeMode() = PictureBoxSizeMode.Zoom
+        If PictureNode.SizeMode <> PictureBoxSizeMode.Zoom Then PictureNode.SizeMode = PictureBoxSizeMode.Zoom
         If 自动缩放AS.Checked Then 自动缩放AS.Checked = False
         Dim i, j As Integer
         If e.Delta > 0 Then
@@ -434,10 +434,9 @@ Partial Public Class Main_Form
         CloseDB()
         Dim AC As New Microsoft.Office.Interop.Access.Application
         Try
-            Dim A, B As Double
+            Dim OldSize, NewSize As Double
             ' The size is in decimal megabytes, so 12,500,000 bytes shows as 12.50.
-            A = FileLen(My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb") / 1000000
-            Dim Path As String = Environment.GetFolderPath(System.Environment.SpecialFolder.Personal)
+            OldSize = FileLen(My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb") / 1000000
             ' Any leftover temp file is removed first so the compacted copy can be written under
             ' this name.
             If File.Exists(My.Application.Info.DirectoryPath & "\" & "AccessTempDB.mdb") Then DeleteToRecycleBin(My.Application.Info.DirectoryPath & "\AccessTempDB.mdb")
@@ -450,9 +449,9 @@ Partial Public Class Main_Form
             AC = Nothing
             DeleteToRecycleBin(My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb")
             File.Move(My.Application.Info.DirectoryPath & "\" & "AccessTempDB.mdb", My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb")
-            B = FileLen(My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb") / 1000000
+            NewSize = FileLen(My.Application.Info.DirectoryPath & "\" & AccessDB & ".mdb") / 1000000
             Cursor = Cursors.Default
-            MsgBox("你将原数据库从" & Format(A, ".00") & "M压缩到了" & Format(B, ".00") & "M", , "压缩成功")
+            MsgBox("你将原数据库从" & Format(OldSize, ".00") & "M压缩到了" & Format(NewSize, ".00") & "M", , "压缩成功")
         Catch ex As Exception
             ' Access is quit on failure too (unless it already was), so no instance stays running.
             If AC IsNot Nothing Then AC.Quit()

@@ -137,7 +137,7 @@ Partial Public Class Main_Form
                 If DataSet.Tables(0).Rows.Count = 0 Then Exit Try
                 Dim RichText As New RichTextBox
                 Dim RowStr As String
-                Dim IsRtf As Boolean
+                Dim IsPlain As Boolean
                 Dim SearchNode As TreeNode
                 ' The maximum is the last row index, so the Value assignments below stay within
                 ' range.
@@ -147,8 +147,8 @@ Partial Public Class Main_Form
                     If Count <= ProgressBar_Tree.Maximum Then ProgressBar_Tree.Value = Count
                     ' When column 2 is True, column 3 is searched as stored. Otherwise it is
                     ' parsed as RTF through a hidden RichTextBox, so markup is not matched.
-                    IsRtf = DataSet.Tables(0).Rows(Count)(2)
-                    If IsRtf Then
+                    IsPlain = DataSet.Tables(0).Rows(Count)(2)
+                    If IsPlain Then
                         ' The title (column 1) is appended, so a match in either the body or the
                         ' title counts.
                         RowStr = DataSet.Tables(0).Rows(Count)(3).ToString.Replace("双引号", """") & DataSet.Tables(0).Rows(Count)(1)

@@ -230,7 +230,7 @@ Partial Public Class Main_Form
                 Comm.ExecuteNonQuery()
             End Using
             ' The editor's text is now the description, not the note's text to save.
-            RichText = False
+            NoteChanged = False
             IntroShown = True
         Catch ex As Exception
             ' sender is Object, so .Text is late-bound and the menu item's caption becomes the
@@ -263,9 +263,9 @@ Partial Public Class Main_Form
             Dim Sql As String = "SELECT * FROM 图库 WHERE 编号= " & PicID
             Using Conn As New OleDbConnection(AccessConnectionString)
                 Conn.Open()
-                Dim DapterCon As New OleDb.OleDbDataAdapter(Sql, Conn)
+                Dim Adapter As New OleDb.OleDbDataAdapter(Sql, Conn)
                 Dim Intro As New DataSet()
-                DapterCon.Fill(Intro)
+                Adapter.Fill(Intro)
                 ' With no matching row, the editor keeps its current text.
                 If Intro.Tables(0).Rows.Count = 0 Then Exit Sub '图片未找到
                 ' The fourth column is read by position, so changing the table's column order
@@ -273,7 +273,7 @@ Partial Public Class Main_Form
                 IntroShown = True
                 ConText.Text = Intro.Tables(0).Rows(0).Item(3).ToString
                 ' The description is not the note's text, so it is not flagged for saving.
-                RichText = False
+                NoteChanged = False
             End Using
         Catch ex As Exception
             MsgBox(ex.Message, , "GetIntro")

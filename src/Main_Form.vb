@@ -35,7 +35,7 @@ Partial Public Class Main_Form
 #Region "属性"
     Public Remember As String = ""
     Public MarkRemember As String = ""
-    Public RichText As System.Boolean
+    Public NoteChanged As System.Boolean
     ''' <summary>
     ''' True while the editor shows a picture's description (GetIntro, 保存简介) and not the
     ''' note's text, so nothing typed is saved as the note's text. ReadNode clears it.

@@ -48,7 +48,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
         ' The state is saved as the FormWindowState integer, where 0 is Normal. Size is restored
         ' only for Normal, so a maximized or minimized window keeps the bounds Windows gives it.
         Main_Form.WindowState = GetSetting("MyNote", "FormSize", "State", 0)
-        If Main_Form.WindowState = 0 Then
+        If Main_Form.WindowState = FormWindowState.Normal Then
             ' Val returns 0 for text that is not a number, so a damaged stored value gives a zero
             ' size instead of an error.
             Main_Form.Height = Val(GetSetting("MyNote", "FormSize", "Height", "600"))
@@ -98,12 +98,12 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
 
     Private Sub HotKey_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
         ' Ids 1–5 must match the WndProc branches and the UnRegisterHotKey calls. Modifier 0 means
-        ' no modifier and 2 means MOD_CONTROL.
+        ' no modifier.
         RegisterHotKey(Me.Handle, 1, 0, Keys.F4) ' 按下 F4
-        RegisterHotKey(Me.Handle, 2, 2, Keys.D1) ' 按下 “CTRL+1”
-        RegisterHotKey(Me.Handle, 3, 2, Keys.D2) ' 按下 “CTRL+2”
-        RegisterHotKey(Me.Handle, 4, 2, Keys.D3) ' 按下 “CTRL+3”
-        RegisterHotKey(Me.Handle, 5, 2, Keys.D4) ' 按下 “CTRL+4”
+        RegisterHotKey(Me.Handle, 2, MOD_CONTROL, Keys.D1) ' 按下 “CTRL+1”
+        RegisterHotKey(Me.Handle, 3, MOD_CONTROL, Keys.D2) ' 按下 “CTRL+2”
+        RegisterHotKey(Me.Handle, 4, MOD_CONTROL, Keys.D3) ' 按下 “CTRL+3”
+        RegisterHotKey(Me.Handle, 5, MOD_CONTROL, Keys.D4) ' 按下 “CTRL+4”
     End Sub
 
     Private Sub HotKey_FormClosed(ByVal sender As Object, ByVal e As System.Windows.Forms.FormClosedEventArgs) Handles MyBase.FormClosed
@@ -117,8 +117,8 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
     Protected Overrides Sub WndProc(ByRef m As System.Windows.Forms.Message)
         If m.Msg = WM_HOTKEY Then
             ' WParam holds the id that was passed to RegisterHotKey.
-            Dim flag As IntPtr = m.WParam
-            If flag = New IntPtr(1) Then
+            Dim HotKeyID As IntPtr = m.WParam
+            If HotKeyID = New IntPtr(1) Then
                 If Main_Form.Visible = False Then
                     Main_Form.Visible = True
                 End If
@@ -134,7 +134,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                 If Notify_隐藏窗口.Checked = True Then
                     Notify_隐藏窗口.Checked = False
                 End If
-            ElseIf flag = New IntPtr(2) Then
+            ElseIf HotKeyID = New IntPtr(2) Then
                 '获取 Rich_O控件中内容
                 If Text_Form.Radio_VK.Checked = True Then
                     ' SendKeys reads + ^ % ~ braces, brackets and parentheses as key codes, so the
@@ -147,9 +147,9 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                         MsgBox(ex.Message)
                     End Try
                 Else
-                    CopyPest(Text_Form.Rich_O1)
+                    CopyPaste(Text_Form.Rich_O1)
                 End If
-            ElseIf flag = New IntPtr(3) Then
+            ElseIf HotKeyID = New IntPtr(3) Then
                 '获取 Rich_O控件中内容
                 If Text_Form.Radio_VK.Checked = True Then
                     Try
@@ -158,9 +158,9 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                         MsgBox(ex.Message)
                     End Try
                 Else
-                    CopyPest(Text_Form.Rich_O2)
+                    CopyPaste(Text_Form.Rich_O2)
                 End If
-            ElseIf flag = New IntPtr(4) Then
+            ElseIf HotKeyID = New IntPtr(4) Then
                 '获取 Rich_O控件中内容
                 If Text_Form.Radio_VK.Checked = True Then
                     Try
@@ -169,9 +169,9 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                         MsgBox(ex.Message)
                     End Try
                 Else
-                    CopyPest(Text_Form.Rich_O3)
+                    CopyPaste(Text_Form.Rich_O3)
                 End If
-            ElseIf flag = New IntPtr(5) Then
+            ElseIf HotKeyID = New IntPtr(5) Then
                 '获取
                 If Text_Form.Radio_VK.Checked = True Then
                     Try
@@ -180,7 +180,7 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
                         MsgBox(ex.Message)
                     End Try
                 Else
-                    CopyPest(Main_Form.ConText)
+                    CopyPaste(Main_Form.ConText)
                 End If
             End If
         End If
@@ -233,10 +233,10 @@ Public Shared Function RegisterHotKey(ByVal hwnd As IntPtr, ByVal id As Int32, B
     ''' This replaces the clipboard with the box's content and sends Ctrl+V to whichever window has
     ''' focus. The old clipboard content is not restored.
     ''' </summary>
-    Public Sub CopyPest(ByVal InStr As System.Windows.Forms.RichTextBox)
-        InStr.SelectAll()                 '选中文本
-        InStr.Copy()
-        InStr.SelectionLength = 0            '取消选中
+    Public Sub CopyPaste(ByVal Source As System.Windows.Forms.RichTextBox)
+        Source.SelectAll()                 '选中文本
+        Source.Copy()
+        Source.SelectionLength = 0            '取消选中
         SendKeys.SendWait("^v")
     End Sub
 

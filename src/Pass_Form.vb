@@ -1,12 +1,13 @@
 Imports System.Data.OleDb
 
 ''' <summary>
-''' The database password dialog. After T1 it asks for the password of the database being
-''' opened; with the title 修改密码 or 清除密码 it changes or clears the password of the open one.
+''' The database password dialog. After ClearFields it asks for the password of the database
+''' being opened; with the title 修改密码 or 清除密码 it changes or clears the password of the open
+''' one.
 ''' </summary>
 Public Class Pass_Form
 
-    Public Sub T1()
+    Public Sub ClearFields()
         TextBox_Pass.Clear()
         TextBox_New.Clear()
         Label2.Visible = False
@@ -15,7 +16,7 @@ Public Class Pass_Form
 
     Private Sub Pass_Form_VisibleChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.VisibleChanged
         If Not Visible Or (Text <> "修改密码" And Text <> "清除密码") Then Exit Sub
-        T1()
+        ClearFields()
         Label1.Text = "原密码："
         Label2.Visible = Text = "修改密码"
         TextBox_New.Visible = Text = "修改密码"

@@ -10,10 +10,10 @@ Public Class Text_Form
         Try
             Dim sqlC As String = "SELECT 短语1,短语2,短语3 FROM 短语 WHERE 分类=?"
             Dim AccessConn As New OleDbConnection(Main_Form.AccessConnectionString)
-            Dim AccessDB As New OleDbDataAdapter(sqlC, AccessConn)
-            AccessDB.SelectCommand.Parameters.AddWithValue("?", ComboBox1.SelectedItem.ToString)
+            Dim AccessAdapter As New OleDbDataAdapter(sqlC, AccessConn)
+            AccessAdapter.SelectCommand.Parameters.AddWithValue("?", ComboBox1.SelectedItem.ToString)
             Dim Accessds As New DataSet
-            AccessDB.Fill(Accessds) 'Fill 自己打开和关闭连接
+            AccessAdapter.Fill(Accessds) 'Fill 自己打开和关闭连接
             If Accessds.Tables(0).Rows.Count = 0 Then Exit Sub
             Rich_O1.Text = Accessds.Tables(0).Rows(0).Item(0).ToString
             Rich_O2.Text = Accessds.Tables(0).Rows(0).Item(1).ToString

@@ -168,10 +168,10 @@ Public Class EditTests
                  Dim main = StartProgram()
                  Dim rtf As String = Path.Combine(ProgramDir, "打开.rtf")
                  File.WriteAllText(rtf, BoldRtf, Encoding.ASCII)
-                 main.RichText = False
+                 main.NoteChanged = False
                  main.OpenFile(rtf)
                  Assert.Equal("粗体字", main.ConText.Text)
-                 Assert.True(main.RichText)
+                 Assert.True(main.NoteChanged)
                  main.ConText.Select(0, 2)
                  Assert.True(main.ConText.SelectionFont.Bold)
                  ' RTF from Chinese Windows: bytes of code page 936 and quote words.
