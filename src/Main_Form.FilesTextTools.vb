@@ -90,9 +90,7 @@ Partial Public Class Main_Form
             OpenFileAll.Title = "打开"
             OpenFileAll.Filter = "文本文档|*.txt|Rtf文档|*.rtf|图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             If OpenFileAll.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            Dim FileName As String
-            FileName = OpenFileAll.FileName
-            OpenFile(FileName)
+            OpenFile(OpenFileAll.FileName)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -107,9 +105,7 @@ Partial Public Class Main_Form
             SaveFileAll.Title = "保存"
             SaveFileAll.Filter = "文本文档|*.txt|Rtf文档|*.rtf"
             If SaveFileAll.ShowDialog() = Windows.Forms.DialogResult.Cancel Then Exit Sub
-            Dim FileNameStr As String
-            FileNameStr = SaveFileAll.FileName
-            SaveFile(FileNameStr)
+            SaveFile(SaveFileAll.FileName)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -206,7 +202,7 @@ Partial Public Class Main_Form
                 ' Column 2 tells plain text (True) from RTF (False). Column 3 holds the body with
                 ' each double quote stored as the placeholder "双引号", which is turned back here.
                 If CBool(AccessDataSet.Tables(0).Rows(0)(2)) Then
-                    Dim StrText As String = AccessDataSet.Tables(0).Rows(0)(3).ToString.Replace("双引号", Chr(34))
+                    Dim StrText As String = AccessDataSet.Tables(0).Rows(0)(3).ToString.Replace("双引号", ControlChars.Quote)
                     ' A body that is empty or only whitespace gives no file, but the node's
                     ' children are still visited below.
                     If StrText.Trim <> "" Then
@@ -219,7 +215,7 @@ Partial Public Class Main_Form
                     End If
                 Else
                     Dim TextStr As New System.Windows.Forms.RichTextBox()
-                    TextStr.Rtf = AccessDataSet.Tables(0).Rows(0)(3).ToString.Replace("双引号", Chr(34))
+                    TextStr.Rtf = AccessDataSet.Tables(0).Rows(0)(3).ToString.Replace("双引号", ControlChars.Quote)
                     If TextStr.Text.Trim <> "" Then
                         Dim FileNameStr As String = PathStr + "\" & CurTreeNode.FullPath & ".rtf" '设定保存的本地文件
                         If System.IO.Directory.Exists(IO.Path.GetDirectoryName(FileNameStr)) = False Then System.IO.Directory.CreateDirectory(IO.Path.GetDirectoryName(FileNameStr))
@@ -274,9 +270,9 @@ Partial Public Class Main_Form
 #End Region
 #Region "删除"
     Private Sub 删除所有断行MenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 删除所有断行MenuItem.Click
-        ' RichTextBox.Text uses LF alone for line breaks, so Chr(10) covers them all. The next two
+        ' RichTextBox.Text uses LF alone for line breaks, so vbLf covers them all. The next two
         ' lines also strip ASCII spaces and the ideographic space U+3000.
-        ConText.Text = ConText.Text.Replace(Chr(10), "")
+        ConText.Text = ConText.Text.Replace(vbLf, "")
         ConText.Text = ConText.Text.Replace(Chr(32), "")
         ConText.Text = ConText.Text.Replace(ChrW(12288), "")
     End Sub
@@ -284,8 +280,8 @@ Partial Public Class Main_Form
         Dim StrT As String = ConText.Text
         ' One Replace is not enough. Four LFs become two after the first pass and one after the
         ' second, so the loop runs until nothing changes.
-        While StrT <> StrT.ToString.Replace(Chr(10) & Chr(10), Chr(10))
-            StrT = StrT.ToString.Replace(Chr(10) & Chr(10), Chr(10))
+        While StrT <> StrT.Replace(vbLf & vbLf, vbLf)
+            StrT = StrT.Replace(vbLf & vbLf, vbLf)
         End While
         ConText.Text = StrT
     End Sub
@@ -326,8 +322,8 @@ Partial Public Class Main_Form
         Next
         ' Curly double quotes live in the RTF as the control words \ldblquote and \rdblquote, not
         ' as text, so they are replaced in the RTF source after the text pass.
-        MyRichTextBox.Rtf = MyRichTextBox.Rtf.Replace("\ldblquote", Chr(34))
-        MyRichTextBox.Rtf = MyRichTextBox.Rtf.Replace("\rdblquote", Chr(34))
+        MyRichTextBox.Rtf = MyRichTextBox.Rtf.Replace("\ldblquote", ControlChars.Quote)
+        MyRichTextBox.Rtf = MyRichTextBox.Rtf.Replace("\rdblquote", ControlChars.Quote)
         ConText.Rtf = MyRichTextBox.Rtf
     End Sub
     Private Sub 英中标点转换MenuItem_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles 英中标点转换MenuItem.Click
@@ -392,11 +388,11 @@ Partial Public Class Main_Form
                     ' Each child is appended as LF, column 1, LF, then the body. An RTF body is
                     ' reduced to plain text through a scratch box. Rows come in the order the
                     ' query returns them, as it has no ORDER BY.
-                    ConText.Text = ConText.Text & Chr(10) & AccessDataSet.Tables(0).Rows(Num)(1) & Chr(10) & AccessDataSet.Tables(0).Rows(Num)(3).ToString.Replace("双引号", Chr(34))
+                    ConText.Text = ConText.Text & vbLf & AccessDataSet.Tables(0).Rows(Num)(1) & vbLf & AccessDataSet.Tables(0).Rows(Num)(3).ToString.Replace("双引号", ControlChars.Quote)
                 Else
                     Dim TextStr As New System.Windows.Forms.RichTextBox()
-                    TextStr.Rtf = AccessDataSet.Tables(0).Rows(Num)(3).ToString.Replace("双引号", Chr(34))
-                    ConText.Text = ConText.Text & Chr(10) & AccessDataSet.Tables(0).Rows(Num)(1) & Chr(10) & TextStr.Text
+                    TextStr.Rtf = AccessDataSet.Tables(0).Rows(Num)(3).ToString.Replace("双引号", ControlChars.Quote)
+                    ConText.Text = ConText.Text & vbLf & AccessDataSet.Tables(0).Rows(Num)(1) & vbLf & TextStr.Text
                 End If
             Next
 
@@ -404,7 +400,7 @@ Partial Public Class Main_Form
             ProgressBar_Con.Visible = False
             TackPlace.Visible = True
         Catch ex As Exception
-            MsgBox("合并节点出错：" & Chr(13) & Chr(10) & "信息：" & ex.Message, , "读取")
+            MsgBox("合并节点出错：" & vbCrLf & "信息：" & ex.Message, , "读取")
         End Try
     End Sub
 #Region "分割"
@@ -425,14 +421,12 @@ Partial Public Class Main_Form
         If Dir_TreeView.SelectedNode Is Nothing Or Dir_TreeView.SelectedNode Is Dir_TreeView.Nodes(0) Then Exit Sub
         If MsgBox("删除后记录将不可恢复！是否继续？", MsgBoxStyle.YesNo, "警告") = MsgBoxResult.No Then Exit Sub
         Me.Cursor = Cursors.WaitCursor
-        Dim NComNodeName As String
-        NComNodeName = Dir_TreeView.SelectedNode.Name
         ' Fits the bar to the left pane of the splitter.
         ProgressBar_Tree.Width = FormBoder.SplitterDistance - 4
         Status_CurNode.Visible = False
         ProgressBar_Tree.Visible = True
         Me.Refresh()
-        DelNode(NComNodeName)
+        DelNode(Dir_TreeView.SelectedNode.Name)
         ProgressBar_Tree.Value = 0
         ProgressBar_Tree.Visible = False
         Status_CurNode.Visible = True

@@ -21,7 +21,7 @@ Partial Public Class Main_Form
         Dim I As Integer
         Com_DB.Items.Clear()
         For I = 0 To Path.Length - 1
-            Com_DB.Items.Add(System.IO.Path.GetFileNameWithoutExtension((Path(I))))
+            Com_DB.Items.Add(System.IO.Path.GetFileNameWithoutExtension(Path(I)))
         Next
         ' When nothing is stored, the database called Note is tried first.
         Dim _AccessDB As String = GetSetting("MyNote", "DBSel", "DBName", "Note")
@@ -307,8 +307,7 @@ Partial Public Class Main_Form
                 Exit Sub
             End If
             e.Effect = DragDropEffects.None
-            Dim FileName As String = MyFiles.GetValue(0).ToString()
-            OpenFile(FileName)
+            OpenFile(MyFiles(0))
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try
@@ -372,9 +371,9 @@ Partial Public Class Main_Form
             If 清除格式_ToolStrip.Checked Then
                 ' Every double quote is stored as the literal word 双引号, so saved text never holds
                 ' a quote character.
-                Text = ConText.Text.Replace(Chr(&H22), "双引号")
+                Text = ConText.Text.Replace(ControlChars.Quote, "双引号")
             Else
-                Text = ConText.Rtf.Replace(Chr(&H22), "双引号")
+                Text = ConText.Rtf.Replace(ControlChars.Quote, "双引号")
             End If
             ' OleDb binds ? by position, so the parameter name below is only a label.
             SaveText = "UPDATE 记录 SET 文本=? WHERE 编号=" & Dir_TreeView.SelectedNode.Name
@@ -472,7 +471,7 @@ Partial Public Class Main_Form
                 Else
                     ' RichTextBox separates lines with LF alone. For example, "a" LF "b" is
                     ' written as "a" CR LF "b", in the system ANSI code page.
-                    IO.File.WriteAllText(FileName, ConText.Text.Replace(Chr(10), vbCrLf), System.Text.Encoding.Default)
+                    IO.File.WriteAllText(FileName, ConText.Text.Replace(vbLf, vbCrLf), System.Text.Encoding.Default)
                 End If
             Catch ex As Exception
                 MsgBox(ex.Message)

@@ -103,7 +103,7 @@ Partial Public Class Main_Form
                     ' If the picture pane is collapsed to within 25 px of the bottom, it is opened
                     ' to a third. Example: height 600 and distance 590 give 200.
                     If ConBoder.SplitterDistance > ConBoder.Height - 25 Then
-                        ConBoder.SplitterDistance = ConBoder.Height * 1 / 3
+                        ConBoder.SplitterDistance = ConBoder.Height / 3
                     End If
 
                 Catch ex As Exception

@@ -190,8 +190,7 @@ Partial Public Class Main_Form
             SaveFileAll.Title = "保存"
             SaveFileAll.Filter = "图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             If SaveFileAll.ShowDialog = DialogResult.Cancel Then Exit Sub
-            Dim url As String = SaveFileAll.FileName
-            PictureNode.Image.Save(url)
+            PictureNode.Image.Save(SaveFileAll.FileName)
         Catch ex As Exception
             MsgBox(ex.Message)
         End Try

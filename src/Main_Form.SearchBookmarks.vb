@@ -421,7 +421,7 @@ Partial Public Class Main_Form
             If InStr(ADWeb.Document.Links(Index).OuterHtml, "item.taobao.com") And ADWeb.Document.Links(Index).OuterText IsNot Nothing Then
                 ' Links with three or fewer characters of text are skipped.
                 If ADWeb.Document.Links(Index).OuterText.Length > 3 Then
-                    ADLink = ADWeb.Document.Links(Index).OuterHtml.Split("?")(1).Split("t")(0).Replace(Chr(34) & " ", "").Replace("id=", "").Trim & vbCrLf & ADLink
+                    ADLink = ADWeb.Document.Links(Index).OuterHtml.Split("?")(1).Split("t")(0).Replace(ControlChars.Quote & " ", "").Replace("id=", "").Trim & vbCrLf & ADLink
                     ' ADText is built the same way, by prepending, so ADText and ADLink keep the
                     ' same line index for each link, and the first link on the page ends up last.
                     ADText = ADWeb.Document.Links(Index).OuterText.Trim & vbCrLf & ADText

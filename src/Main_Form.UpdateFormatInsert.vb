@@ -157,8 +157,7 @@ Partial Public Class Main_Form
             OpenFileAll.Filter = "图片文件|*.jpg;*.gif;*.png;*.bmp|所有文件|*.*"
             ' Any result except Cancel opens the chosen file.
             If OpenFileAll.ShowDialog <> Windows.Forms.DialogResult.Cancel Then
-                Dim FileName As String = OpenFileAll.FileName
-                OpenFile(FileName)
+                OpenFile(OpenFileAll.FileName)
             End If
         Catch ex As Exception
             MsgBox(ex.Message)
